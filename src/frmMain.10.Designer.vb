@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents spnPedal0HeelPad As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedalTB6Padding As System.Windows.Forms.Label
+    Friend WithEvents labPedalTB6PaddingHeel As System.Windows.Forms.Label
+    Friend WithEvents pnlPedal1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlPedal2 As System.Windows.Forms.Panel
+    Friend WithEvents labPedal1BS2 As System.Windows.Forms.Label
+    Friend WithEvents labPedal2BS2 As System.Windows.Forms.Label
+    Friend WithEvents pnlEffects As System.Windows.Forms.Panel
+    Friend WithEvents pnlPatches As System.Windows.Forms.Panel
+    Friend WithEvents pnlSteppers As System.Windows.Forms.Panel
+    Friend WithEvents pnlPedals As System.Windows.Forms.Panel
+    Friend WithEvents labPatchName As System.Windows.Forms.Label
+    Friend WithEvents txtPatchName As System.Windows.Forms.TextBox
+    Friend WithEvents spnPatchChannel As System.Windows.Forms.NumericUpDown
+    Friend WithEvents spnDefaultChannel As System.Windows.Forms.NumericUpDown
+    Friend WithEvents mnuFswPage2nd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2ndSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFswPatch2ndBankPatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2nd8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuPage2ndUp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2ndDown As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPage2ndPrev As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents labOvrAbout As System.Windows.Forms.Label
+    Friend WithEvents labFsw05b As RoundedLabel
+    Friend WithEvents labFsw04b As RoundedLabel
+    Friend WithEvents labFsw03b As RoundedLabel
+    Friend WithEvents labFsw02b As RoundedLabel
+    Friend WithEvents labFsw01b As RoundedLabel
+    Friend WithEvents labFsw12b As RoundedLabel
+    Friend WithEvents labFsw11b As RoundedLabel
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents labFsw05 As System.Windows.Forms.Label
+    Friend WithEvents labfsw04 As System.Windows.Forms.Label
+    Friend WithEvents labFsw03 As System.Windows.Forms.Label
+    Friend WithEvents labFsw02 As System.Windows.Forms.Label
+    Friend WithEvents labFsw01 As System.Windows.Forms.Label
+    Friend WithEvents labPedal2a As RoundedLabel
+    Friend WithEvents labPedal1a As RoundedLabel
+    Friend WithEvents labPedal0a As RoundedLabel
+    Friend WithEvents labFileMsg As System.Windows.Forms.Label
+    Friend WithEvents labFxEffect2nd As RoundedLabel
+    Friend WithEvents labPedalAutoEffect As RoundedLabel
+    Friend WithEvents tabGlobalOptions As System.Windows.Forms.TabControl
+    Friend WithEvents tabDefaultOptions As System.Windows.Forms.TabPage
+    Friend WithEvents tabPedalOptions As System.Windows.Forms.TabPage
+    Friend WithEvents grpPedalOnboardGlobal As System.Windows.Forms.GroupBox
+    Friend WithEvents grpPedal2Global As System.Windows.Forms.GroupBox
+    Friend WithEvents grpPedal1Global As System.Windows.Forms.GroupBox
+    Friend WithEvents tabDisplayOptions As System.Windows.Forms.TabPage
+    Friend WithEvents labHelpPedalGlobal As System.Windows.Forms.Label
+    Friend WithEvents labPageWarning As System.Windows.Forms.Label
+    Friend WithEvents labAndHold As System.Windows.Forms.Label
+    Friend WithEvents labOrHold As System.Windows.Forms.Label
+    Friend WithEvents labBankChange As System.Windows.Forms.Label
+    Friend WithEvents mnuFswBank2nd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndD As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndG As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndI As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndJ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndQ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndW As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndX As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBank2ndY As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuBank2ndUp As System.Windows.Forms.ToolStripMenuItem
+End Class

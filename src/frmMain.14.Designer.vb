@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuMsgPasteAbove As ToolStripMenuItem
+    Friend WithEvents mnuMsgPasteAtEnd As ToolStripMenuItem
+    Friend WithEvents chkAxeFxDisplayPreset1 As CheckBox
+    Friend WithEvents SaveFileDialog1 As SaveFileDialog
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents labPedalDual As Label
+    Friend WithEvents cmbDisplayBottom As ComboBox
+    Friend WithEvents cmbDisplayTop As ComboBox
+    Friend WithEvents chkDisplayBankID As CheckBox
+    Friend WithEvents chkDisplayPatchID As CheckBox
+    Friend WithEvents labAbbrevLegend As Label
+    Friend WithEvents labLcdBottom As Label
+    Friend WithEvents labLcdTop As Label
+    Friend WithEvents labLcdPage As Label
+    Friend WithEvents grpGlobalPages As GroupBox
+    Friend WithEvents chkPageUpDown8 As CheckBox
+    Friend WithEvents chkPageUpDown7 As CheckBox
+    Friend WithEvents chkPageUpDown6 As CheckBox
+    Friend WithEvents chkPageUpDown5 As CheckBox
+    Friend WithEvents chkPageUpDown4 As CheckBox
+    Friend WithEvents chkPageUpDown3 As CheckBox
+    Friend WithEvents chkPageUpDown2 As CheckBox
+    Friend WithEvents chkPageUpDown1 As CheckBox
+    Friend WithEvents labFswPedal1DescB As Label
+    Friend WithEvents labFswPedal2DescB As Label
+    Friend WithEvents labTbModelCopy As Label
+    Friend WithEvents labShowGroupEffects As Label
+    Friend WithEvents optGroupYellow As RadioButton
+    Friend WithEvents optGroupGreen As RadioButton
+    Friend WithEvents optGroupRed As RadioButton
+    Friend WithEvents labGroupYellow As Label
+    Friend WithEvents labGroupGreen As Label
+    Friend WithEvents labGroupRed As Label
+    Friend WithEvents labFswPedal0DescB As Label
+    Friend WithEvents labFswPedal0DescA As Label
+    Friend WithEvents imgInfo As ImageList
+    Friend WithEvents mnuFswEffect2nd As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator
+    Friend WithEvents mnuBank2ndToggle As ToolStripMenuItem
+    Friend WithEvents labTapInfo As Label
+    Friend WithEvents grpPatchReselect As GroupBox
+    Friend WithEvents optPatchReset As RadioButton
+    Friend WithEvents labReselect As Label
+    Friend WithEvents optPatchToggle As RadioButton
+    Friend WithEvents optPatchBack As RadioButton
+    Friend WithEvents labFswMainOnly As Label
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents chkEffectOffIsOn As CheckBox
+    Friend WithEvents labPcRange As Label
+    Friend WithEvents cmbPcNumbers As ComboBox
+    Friend WithEvents labGlobalPcNumbers As Label
+    Friend WithEvents optStepperPcStart As RadioButton
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents optStepperPcCurrent As RadioButton
+    Friend WithEvents labShowGroupFx As Label
+    Friend WithEvents labPageName8 As Label
+    Friend WithEvents labPageName7 As Label
+    Friend WithEvents labPageName6 As Label
+    Friend WithEvents labPageName5 As Label
+    Friend WithEvents labPageName4 As Label
+    Friend WithEvents labPageName3 As Label
+    Friend WithEvents labPageName2 As Label
+    Friend WithEvents labPageName1 As Label
+    Friend WithEvents pnlDefault As Panel
+    Friend WithEvents butLayoutClear As Button
+    Friend WithEvents butLayoutCopy As Button
+    Friend WithEvents mnuMainLayout As ToolStripMenuItem
+    Friend WithEvents mnuLayoutClear As ToolStripMenuItem
+    Friend WithEvents mnuLayoutCopy As ToolStripMenuItem
+    Friend WithEvents mnuLayoutPageOrder As ToolStripMenuItem
+    Friend WithEvents mnuMainOverrides As ToolStripMenuItem
+    Friend WithEvents mnuOverrideNew As ToolStripMenuItem
+    Friend WithEvents mnuOverrideChange As ToolStripMenuItem
+    Friend WithEvents mnuOverrideFind As ToolStripMenuItem
+    Friend WithEvents mnuOverrideRemove As ToolStripMenuItem
+    Friend WithEvents mnuOverrideSep As ToolStripSeparator
+    Friend WithEvents mnuOverrideAbout As ToolStripMenuItem
+    Friend WithEvents mnuMainBanks As ToolStripMenuItem
+    Friend WithEvents mnuBankAdd As ToolStripMenuItem
+    Friend WithEvents mnuBankRename As ToolStripMenuItem
+    Friend WithEvents mnuBankRemove As ToolStripMenuItem
+    Friend WithEvents mnuMainEffects As ToolStripMenuItem
+    Friend WithEvents mnuEffectAdd As ToolStripMenuItem
+    Friend WithEvents mnuEffectRename As ToolStripMenuItem
+    Friend WithEvents mnuEffectRemove As ToolStripMenuItem
+    Friend WithEvents mnuMainPedals As ToolStripMenuItem
+    Friend WithEvents mnuPedalAdd As ToolStripMenuItem
+    Friend WithEvents mnuPedalRename As ToolStripMenuItem
+    Friend WithEvents mnuPedalRemove As ToolStripMenuItem
+    Friend WithEvents mnuMainSteppers As ToolStripMenuItem
+    Friend WithEvents mnuStepperAdd As ToolStripMenuItem
+    Friend WithEvents mnuStepperRename As ToolStripMenuItem
+    Friend WithEvents mnuStepperRemove As ToolStripMenuItem
+    Friend WithEvents mnuMainHelpReport As ToolStripMenuItem
+    Friend WithEvents butAbbrevFx As Button
+    Friend WithEvents labAxeFxInfo As Label
+    Friend WithEvents labHoldSecs As Label
+    Friend WithEvents spnHoldSecs As NumericUpDown
+    Friend WithEvents labHoldTime As Label
+    Friend WithEvents chkGlobalPatchUpDownChangeBank As CheckBox
+    Friend WithEvents mnuMainHelpUpdates As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As ToolStripSeparator
+    Friend WithEvents optEffectStartAxeFx As RadioButton
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Button3 As Button
+    Friend WithEvents labUnusedEffect As Label
+    Friend WithEvents labUnusedStepper As Label
+    Friend WithEvents labUnusedCtrl As Label
+    Friend WithEvents pnlSplitter As Panel
+    Friend WithEvents labBacktrackOr As Label
+    Friend WithEvents chkBacktrackCustom As CheckBox
+    Friend WithEvents butBacktracking As Button
+    Friend WithEvents labAbout As Label
+    Friend WithEvents labAxeFxEffectOff As Label
+    Friend WithEvents cmbAxeFxEffectOff As ComboBox
+    Friend WithEvents grpDisplayHoldLeds As GroupBox
+    Friend WithEvents labFswLeds As Label
+    Friend WithEvents optHoldLedNone As RadioButton
+    Friend WithEvents optHoldLedFlash As RadioButton
+    Friend WithEvents lab2ndEffectInfo As Label
+    Friend WithEvents mnuBank2ndPrev As ToolStripMenuItem
+    Friend WithEvents mnuFswBankPrev As ToolStripMenuItem
+    Friend WithEvents chkAxeFxAutoSync As CheckBox
+    Friend WithEvents cmbModel As ToolStripComboBox
+    Friend WithEvents mnuEffectSep As ToolStripSeparator
+    Friend WithEvents mnuEffectGroupBrowser As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As ToolStripSeparator
+    Friend WithEvents mnuToolsBrowser As ToolStripMenuItem
+    Friend WithEvents mnuEffectAbbrevBrowser As ToolStripMenuItem
+    Friend WithEvents labHasOverrides As Label
+    Friend WithEvents mnuFswPatch2ndReset As ToolStripMenuItem
+    Friend WithEvents mnuFswPatchReset As ToolStripMenuItem
+    Friend WithEvents tabNotes As TabPage
+    Friend WithEvents txtNotes As TextBox
+    Friend WithEvents labNotes As Label
+    Friend WithEvents mnuNotesEdit As ContextMenuStrip
+    Friend WithEvents mnuNotesUndo As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As ToolStripSeparator
+    Friend WithEvents mnuNotesCut As ToolStripMenuItem
+    Friend WithEvents mnuNotesCopy As ToolStripMenuItem
+    Friend WithEvents mnuNotesPaste As ToolStripMenuItem
+    Friend WithEvents mnuNotesDelete As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As ToolStripSeparator
+    Friend WithEvents mnuNotesSelectAll As ToolStripMenuItem
+    Friend WithEvents mnuMainEdit As ToolStripMenuItem
+    Friend WithEvents mnuEditUndo As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As ToolStripSeparator
+    Friend WithEvents mnuEditCut As ToolStripMenuItem
+    Friend WithEvents mnuEditCopy As ToolStripMenuItem
+    Friend WithEvents mnuEditPaste As ToolStripMenuItem
+    Friend WithEvents mnuEditDelete As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As ToolStripSeparator
+    Friend WithEvents mnuEditSelectAll As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As ToolStripSeparator
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tabMain As System.Windows.Forms.TabControl
+    Friend WithEvents tabLayout As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPages As System.Windows.Forms.TabControl
+    Friend WithEvents tabFswPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents labPageBank As System.Windows.Forms.Label
+    Friend WithEvents labPageName As System.Windows.Forms.Label
+    Friend WithEvents cmbPageBank As System.Windows.Forms.ComboBox
+    Friend WithEvents txtPageName As System.Windows.Forms.TextBox
+    Friend WithEvents tabFswPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents tabFswPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents tabPatches As System.Windows.Forms.TabPage
+    Friend WithEvents tabEffects As System.Windows.Forms.TabPage
+    Friend WithEvents tabSteppers As System.Windows.Forms.TabPage
+    Friend WithEvents tabGlobal As System.Windows.Forms.TabPage
+    Friend WithEvents tabPedals As System.Windows.Forms.TabPage
+    Friend WithEvents labPedal2 As System.Windows.Forms.Label
+    Friend WithEvents labPedal1 As System.Windows.Forms.Label
+    Friend WithEvents labPedal0 As System.Windows.Forms.Label
+    Friend WithEvents labFsw06a As RoundedLabel
+    Friend WithEvents labFsw05a As RoundedLabel
+    Friend WithEvents labFsw04a As RoundedLabel
+    Friend WithEvents labFsw03a As RoundedLabel
+    Friend WithEvents labFsw02a As RoundedLabel
+    Friend WithEvents labFsw01a As RoundedLabel
+    Friend WithEvents labFsw12a As RoundedLabel
+    Friend WithEvents labFsw11a As RoundedLabel
+    Friend WithEvents labFsw10a As RoundedLabel
+    Friend WithEvents labFsw09a As RoundedLabel
+    Friend WithEvents labFsw08a As RoundedLabel
+    Friend WithEvents labFsw07a As RoundedLabel
+    Friend WithEvents lstPatchMessages As System.Windows.Forms.ListBox
+    Friend WithEvents grpMidiPc As System.Windows.Forms.GroupBox
+    Friend WithEvents spnPatchNumber As System.Windows.Forms.NumericUpDown
+    Friend WithEvents optMidiPcNone As System.Windows.Forms.RadioButton
+    Friend WithEvents labPatchMidiNumber As System.Windows.Forms.Label
+    Friend WithEvents spnPatchLSB As System.Windows.Forms.NumericUpDown
+    Friend WithEvents optMidiPcDefault As System.Windows.Forms.RadioButton
+    Friend WithEvents chkPatchLSB As System.Windows.Forms.CheckBox
+    Friend WithEvents optMidiPcCustom As System.Windows.Forms.RadioButton
+    Friend WithEvents spnPatchMSB As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkPatchMSB As System.Windows.Forms.CheckBox
+    Friend WithEvents labPatchCustomChannel As System.Windows.Forms.Label
+    Friend WithEvents grpDefaultMidi As System.Windows.Forms.GroupBox
+    Friend WithEvents labGlobalCcOn As System.Windows.Forms.Label
+    Friend WithEvents spnDefaultCcOn As System.Windows.Forms.NumericUpDown
+    Friend WithEvents spnDefaultCcOff As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labGlobalCcOff As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents labGlobalCc As System.Windows.Forms.Label
+    Friend WithEvents labGlobalPc As System.Windows.Forms.Label
+    Friend WithEvents spnDefaultLSB As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkDefaultLSB As System.Windows.Forms.CheckBox
+    Friend WithEvents spnDefaultMSB As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkDefaultMSB As System.Windows.Forms.CheckBox
+    Friend WithEvents labGlobalChannel As System.Windows.Forms.Label
+    Friend WithEvents labFswPedal2DescA As System.Windows.Forms.Label
+    Friend WithEvents labFswPedal2BS2 As System.Windows.Forms.Label
+    Friend WithEvents labGlobalPauseMs As System.Windows.Forms.Label
+    Friend WithEvents spnDefaultPcPause As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labGlobalPause As System.Windows.Forms.Label
+    Friend WithEvents labPatchHeader As System.Windows.Forms.Label
+    Friend WithEvents lstPatchNumber As System.Windows.Forms.ListBox
+    Friend WithEvents labPatchNumber As System.Windows.Forms.Label
+    Friend WithEvents labPatchBank As System.Windows.Forms.Label
+    Friend WithEvents lstPatchBank As System.Windows.Forms.ListBox
+    Friend WithEvents spnPedal1ToePad As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedal1PaddingToe As System.Windows.Forms.Label
+    Friend WithEvents spnPedal1HeelPad As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedal1Padding As System.Windows.Forms.Label
+    Friend WithEvents labPedal1PaddingHeel As System.Windows.Forms.Label
+    Friend WithEvents optPedal1Control As System.Windows.Forms.RadioButton
+    Friend WithEvents optPedal1None As System.Windows.Forms.RadioButton
+    Friend WithEvents optPedal1BS2 As System.Windows.Forms.RadioButton
+    Friend WithEvents chkGeneralBankPatch As System.Windows.Forms.CheckBox
+    Friend WithEvents grpDefaultBacktacking As System.Windows.Forms.GroupBox
+    Friend WithEvents chkBacktrackBanks As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBacktrackPedals As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBacktrackEffects As System.Windows.Forms.CheckBox
+    Friend WithEvents lstStartupMessages As System.Windows.Forms.ListBox
+    Friend WithEvents chkGlobalLimitPatches As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDisplayPageNumber As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbGroupLEDs As System.Windows.Forms.ComboBox
+    Friend WithEvents labEffectHeader As System.Windows.Forms.Label
+    Friend WithEvents lstEffects As System.Windows.Forms.ListBox
+    Friend WithEvents lstEffectOff As System.Windows.Forms.ListBox
+    Friend WithEvents lstEffectOn As System.Windows.Forms.ListBox
+    Friend WithEvents labEffectAbbrev As System.Windows.Forms.Label
+    Friend WithEvents labEffectTitle As System.Windows.Forms.Label
+    Friend WithEvents butEffectRemove As System.Windows.Forms.Button
+    Friend WithEvents butEffectNew As System.Windows.Forms.Button
+    Friend WithEvents labEffectPressCount As System.Windows.Forms.Label
+    Friend WithEvents spnEffectPressCount As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkEffectPressCount As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents labPedalTitle As System.Windows.Forms.Label
+    Friend WithEvents chkCtrlResetSwitch As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCtrlDisableReset As System.Windows.Forms.CheckBox
+    Friend WithEvents spnPedalResetValue As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedalResetX As System.Windows.Forms.Label
+    Friend WithEvents spnPedalCcNumber As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedalCcNumberX As System.Windows.Forms.Label
+    Friend WithEvents lstStepperMsgIndex As System.Windows.Forms.ListBox
+    Friend WithEvents mnuFswB As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFswNone2nd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFswPatch2nd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpDisplayGroupLeds As System.Windows.Forms.GroupBox
+    Friend WithEvents grpDisplayMfc As System.Windows.Forms.GroupBox
+    Friend WithEvents labFswPedal1DescA As System.Windows.Forms.Label
+    Friend WithEvents labFswPedal1BS2 As System.Windows.Forms.Label
+    Friend WithEvents labPatchTitle As System.Windows.Forms.Label
+    Friend WithEvents mnuMain As MenuStripExtended
+    Friend WithEvents mnuMainFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainFileSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator0 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMainFileMidiDump As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MruFile0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MruFile1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MruFile2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MruFile3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MruFile4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileMruSep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMainFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainHelpGuide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMainHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpLayout As System.Windows.Forms.GroupBox
+    Friend WithEvents labQuickStart As System.Windows.Forms.Label
+    Friend WithEvents spnPedal2ToePad As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedal2PaddingToe As System.Windows.Forms.Label
+    Friend WithEvents spnPedal2HeelPad As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedal2Padding As System.Windows.Forms.Label
+    Friend WithEvents labPedal2PaddingHeel As System.Windows.Forms.Label
+    Friend WithEvents optPedal2Control As System.Windows.Forms.RadioButton
+    Friend WithEvents optPedal2None As System.Windows.Forms.RadioButton
+    Friend WithEvents optPedal2BS2 As System.Windows.Forms.RadioButton
+    Friend WithEvents spnPedal0ToePad As System.Windows.Forms.NumericUpDown
+    Friend WithEvents labPedalTB6PaddingToe As System.Windows.Forms.Label
+End Class

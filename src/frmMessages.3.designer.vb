@@ -1,0 +1,49 @@
+Partial Class frmMessages
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents labKeyDesc As System.Windows.Forms.Label
+    Friend WithEvents labOtherBend As System.Windows.Forms.Label
+    Friend WithEvents optNull As System.Windows.Forms.RadioButton
+    Friend WithEvents labCcNumber6 As System.Windows.Forms.Label
+    Friend WithEvents optMfcPatchBack As System.Windows.Forms.RadioButton
+    Friend WithEvents optMfcPatchDown As System.Windows.Forms.RadioButton
+    Friend WithEvents optMfcPatchUp As System.Windows.Forms.RadioButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents optMfcPedalB As System.Windows.Forms.RadioButton
+    Friend WithEvents optMfcPedalA As System.Windows.Forms.RadioButton
+    Friend WithEvents cmbPedalNumber As System.Windows.Forms.ComboBox
+    Friend WithEvents butOk2 As System.Windows.Forms.Button
+    Friend WithEvents butCancel2 As System.Windows.Forms.Button
+    Friend WithEvents tabMfcPedal As System.Windows.Forms.TabPage
+    Friend WithEvents optMfcPedalHeelValue As System.Windows.Forms.RadioButton
+    Friend WithEvents optMfcPedalToeValue As System.Windows.Forms.RadioButton
+    Friend WithEvents optMfcPedalResetValue As System.Windows.Forms.RadioButton
+    Friend WithEvents labMfcPedalName As MFC_Edit.RoundedLabel
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents labPcInfo As Label
+    Friend WithEvents labRpnInfo As Label
+    Friend WithEvents labPedalInfo As Label
+    Friend WithEvents optMfcStepperDown As RadioButton
+    Friend WithEvents optMfcStepperUp As RadioButton
+    Friend WithEvents spnPage As NumericUpDown
+    Friend WithEvents optRelays As RadioButton
+    Friend WithEvents Label41 As Label
+    Friend WithEvents lstRelay4 As ComboBox
+    Friend WithEvents Label42 As Label
+    Friend WithEvents lstRelay3 As ComboBox
+    Friend WithEvents Label43 As Label
+    Friend WithEvents lstRelay2 As ComboBox
+    Friend WithEvents Label44 As Label
+    Friend WithEvents lstRelay1 As ComboBox
+    Friend WithEvents optPause As RadioButton
+    Friend WithEvents labPauseInfo As Label
+    Friend WithEvents Label12 As Label
+    Friend WithEvents spnPause As NumericUpDown
+    Friend WithEvents optMfcStartup As RadioButton
+    Friend WithEvents optMfcAxeFxLooper As RadioButton
+    Friend WithEvents optMfcBankPrev As RadioButton
+    Friend WithEvents optMfcPatchReset As RadioButton
+End Class
