@@ -86,7 +86,7 @@ Partial Public Class frmMain
             labFxEffect2nd.Text = GetName(SettingsType.Effects, DataEffect(21 + ind))
         End If
         ShowEffect2()
-        optEffectStartAxeFx.Visible = (DataGlobal(107) <> AfxModels.None)
+        optEffectStartAxeFx.Visible = (DataGlobal(107) <> AxeFxModel.None)
         ' Only the first set bit of byte 31 counts, in this order: bit 0 scene, bit 1 block
         ' channel, bit 2 block state, bit 3 looper mode. Looper mode also needs a model. If none
         ' of these applies, the plain start state in byte 19 is shown.
@@ -109,7 +109,7 @@ Partial Public Class frmMain
             Else
                 optEffectStartAxeFx.Text = "Set by Axe-FX " & Afx3BlockDesc(GetWord(SettingsType.Effects, 25 + ind)) & " Block State"
             End If
-        ElseIf (DataEffect(31 + ind) And 8) <> 0 And DataGlobal(107) <> AfxModels.None Then
+        ElseIf (DataEffect(31 + ind) And 8) <> 0 And DataGlobal(107) <> AxeFxModel.None Then
             optEffectStartAxeFx.Checked = True
             optEffectStartAxeFx.Text = "Set by Axe-FX Looper Mode "
             If DataGlobal(107) < 4 Then
@@ -194,7 +194,7 @@ Partial Public Class frmMain
         butStepperRemove.Enabled = (DataStepper(0) > 1)
         mnuStepperRemove.Enabled = (DataStepper(0) > 1)
         mnuStepperOrder.Enabled = (DataStepper(0) > 1)
-        optStepperAxeFX.Visible = (DataGlobal(107) <> AfxModels.None)
+        optStepperAxeFX.Visible = (DataGlobal(107) <> AxeFxModel.None)
         ' Byte 34 bit 0 means scene. Bit 1 means block channel and is honoured only for models 4
         ' and up. Otherwise the start mode comes from bit 3 of byte 18 for CC steppers, or of byte
         ' 29 for message steppers, as picked by bit 0 of byte 17.

@@ -97,11 +97,11 @@ Public Class frmAxeFxState
                 If frmAxeFxState_AxeFxInfo.AxeFxBlockId < cmbAxeFxLooperMode.Items.Count Then
                     cmbAxeFxLooperMode.SelectedIndex = frmAxeFxState_AxeFxInfo.AxeFxBlockId
                 End If
-            Case AxeFxInfoTypeEnum.require_set
+            Case AxeFxInfoTypeEnum.NoSelection
         End Select
 
         ' With require_set nothing was chosen yet, so the designer default OFF stays checked.
-        If frmAxeFxState_AxeFxInfo.AxeFxInfoType <> AxeFxInfoTypeEnum.require_set Then
+        If frmAxeFxState_AxeFxInfo.AxeFxInfoType <> AxeFxInfoTypeEnum.NoSelection Then
             ' highlight currently selected default response type
             If frmAxeFxState_AxeFxInfo.AxeFxDefault = EffectStatePC.AfterPcOff Then
                 optDefaultOff.Checked = True

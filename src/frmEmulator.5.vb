@@ -549,7 +549,7 @@ Partial Public Class frmEmulator
 
     Private Sub SendEffect(ind As Byte, action As SendAction)
         Select Case action
-            Case SendAction.EffectToggle, SendAction.EffectActivateA
+            Case SendAction.EffectActivateB, SendAction.EffectActivateA
                 Select Case ReadByteType(SettingsType.Effects, ind, 17)
                     ' Types 1 and 3 toggle. Every other type only switches on, even on a toggle
                     ' press.

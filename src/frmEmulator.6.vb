@@ -654,7 +654,7 @@ Partial Public Class frmEmulator
                             If ReadByteType(SettingsType.Patches, _PatchIndexNow, 21) <> &HFF Then
                                 ' The program number is zero-padded to three digits. Example: 5
                                 ' gives "005".
-                                Fallback = Right("00" & CStr(ReadByteType(SettingsType.Patches, _PatchIndexNow, 24)), 3) & " MIDI Program"
+                                Fallback = Strings.Right("00" & CStr(ReadByteType(SettingsType.Patches, _PatchIndexNow, 24)), 3) & " MIDI Program"
                             Else
                                 Fallback = FallbackBottomRow()
                             End If
@@ -691,7 +691,7 @@ Partial Public Class frmEmulator
                                         Fallback &= "x-"
                                     End If
                                 End If
-                                Fallback &= Right("00" & CStr(ReadByteType(SettingsType.Patches, _PatchIndexNow, 24)), 3) & " MIDI"
+                                Fallback &= Strings.Right("00" & CStr(ReadByteType(SettingsType.Patches, _PatchIndexNow, 24)), 3) & " MIDI"
                             Else
                                 Fallback = FallbackBottomRow()
                             End If

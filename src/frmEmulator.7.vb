@@ -193,13 +193,13 @@ Partial Public Class frmEmulator
             ' Hold LEDs are shown only when bit 4 (16) of global byte 41 is set. Otherwise the
             ' hold LED is always off.
             If iTemp = 1 And (ReadByte(_StartGlobal + 41) And 16) = 0 Then
-                LedColours(iTemp, FswIndex) = LedColour.LedOff
+                LedColours(iTemp, FswIndex) = LedColour.Black
                 Continue For
             End If
 
             Select Case ActNum
                 Case ActStatus.NoAction
-                    LedColours(iTemp, FswIndex) = LedColour.LedOff
+                    LedColours(iTemp, FswIndex) = LedColour.Black
 
                 Case ActStatus.ChangePatch
                     ' The patch parameter here is relative to the bank, with 10 patches per bank.
@@ -207,14 +207,14 @@ Partial Public Class frmEmulator
                     If _PatchIndexNow = _BankIndexNow * 10 + TempFswInd Then
                         LedColours(iTemp, FswIndex) = LedColour.Green
                     Else
-                        LedColours(iTemp, FswIndex) = LedColour.LedOff
+                        LedColours(iTemp, FswIndex) = LedColour.Black
                     End If
 
                 Case ActStatus.SelectPatch, ActStatus.PrevNextPatch
                     If _PatchIndexNow = TempFswInd Then
                         LedColours(iTemp, FswIndex) = LedColour.Green
                     Else
-                        LedColours(iTemp, FswIndex) = LedColour.LedOff
+                        LedColours(iTemp, FswIndex) = LedColour.Black
                     End If
 
                 Case ActStatus.SelectBank
@@ -225,18 +225,18 @@ Partial Public Class frmEmulator
                             If _BankIndexNow = TempFswInd Then
                                 LedColours(iTemp, FswIndex) = LedColour.Blue
                             Else
-                                LedColours(iTemp, FswIndex) = LedColour.LedOff
+                                LedColours(iTemp, FswIndex) = LedColour.Black
                             End If
 
                         Case 28 'Toggle bank
                             If bBankToggle Then
                                 LedColours(iTemp, FswIndex) = LedColour.Blue
                             Else
-                                LedColours(iTemp, FswIndex) = LedColour.LedOff
+                                LedColours(iTemp, FswIndex) = LedColour.Black
                             End If
 
                         Case Else
-                            LedColours(iTemp, FswIndex) = LedColour.LedOff
+                            LedColours(iTemp, FswIndex) = LedColour.Black
                     End Select
 
                 Case ActStatus.ToggleEffect
@@ -274,10 +274,10 @@ Partial Public Class frmEmulator
                         ' The hold LED is forced off when the tap action toggles effect 0. That is
                         ' the same condition GetLayoutInfo records in _TapFswOnPage.
                         If iTemp = 1 And (_FswLayoutNow(FswIndex, 0) And &HF) = ActStatus.ToggleEffect And _FswLayoutNow(FswIndex, 1) = 0 Then
-                            LedColours(iTemp, FswIndex) = LedColour.LedOff
+                            LedColours(iTemp, FswIndex) = LedColour.Black
                         End If
                     Else
-                        LedColours(iTemp, FswIndex) = LedColour.LedOff
+                        LedColours(iTemp, FswIndex) = LedColour.Black
                     End If
 
                 Case ActStatus.UpDown
@@ -298,7 +298,7 @@ Partial Public Class frmEmulator
                     ElseIf _StepperValueNow(StepperNum) < LowLimit Then
                         LedColours(iTemp, FswIndex) = LedColour.Blue
                     ElseIf _StepperValueNow(StepperNum) = LowLimit Then ' at start of range
-                        LedColours(iTemp, FswIndex) = LedColour.LedOff
+                        LedColours(iTemp, FswIndex) = LedColour.Black
                     Else
                         LedColours(iTemp, FswIndex) = LedColour.Red
                     End If
@@ -323,13 +323,13 @@ Partial Public Class frmEmulator
                     ElseIf _StepperValueNow(StepperNum) > HighLimit Then
                         LedColours(iTemp, FswIndex) = LedColour.Blue
                     ElseIf _StepperValueNow(StepperNum) = HighLimit Then
-                        LedColours(iTemp, FswIndex) = LedColour.LedOff
+                        LedColours(iTemp, FswIndex) = LedColour.Black
                     Else
                         LedColours(iTemp, FswIndex) = LedColour.Red
                     End If
 
                 Case Else
-                    LedColours(iTemp, FswIndex) = LedColour.LedOff
+                    LedColours(iTemp, FswIndex) = LedColour.Black
             End Select
         Next iTemp
 
@@ -339,7 +339,7 @@ Partial Public Class frmEmulator
             ' the colours set above.
             If PEDAL_FIRST <> 0 Or FswIndex < _FswCount Then
                 LedColours(0, FswIndex) = _PageLedColour
-                LedColours(1, FswIndex) = LedColour.LedOff
+                LedColours(1, FswIndex) = LedColour.Black
             End If
         End If
     End Sub

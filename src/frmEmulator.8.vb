@@ -178,14 +178,14 @@ Partial Public Class frmEmulator
         If sText = "" Then
 
             If rtbMidi.TextLength > 0 Then
-                If Not Right(rtbMidi.Text, 1) = vbLf Then rtbMidi.AppendText(vbLf)
+                If Not Strings.Right(rtbMidi.Text, 1) = vbLf Then rtbMidi.AppendText(vbLf)
             End If
 
         Else
 
             ' Non-empty text always starts on a fresh line.
             If rtbMidi.TextLength > 0 Then
-                If Not Right(rtbMidi.Text, 1) = vbLf Then rtbMidi.AppendText(vbLf)
+                If Not Strings.Right(rtbMidi.Text, 1) = vbLf Then rtbMidi.AppendText(vbLf)
             End If
             rtbMidi.AppendText(sText & vbLf)
 
@@ -303,7 +303,7 @@ Partial Public Class frmEmulator
             For i = 0 To 1
 
                 'AutoEffects
-                If CBool(IIf(i = 0, bPedalModeisA(ind), (Not bPedalModeisA(ind)) Or ((PedalFlags(ind) And PedalFlag.KeyGroup) <> 0))) Then
+                If CBool(IIf(i = 0, bPedalModeisA(ind), (Not bPedalModeisA(ind)) Or ((PedalFlags(ind) And PedalFlag.AssignedDual) <> 0))) Then
                     If (PedalFlags(ind) And CByte(IIf(i <> 0, PedalFlag.AssignedB, PedalFlag.AssignedA))) <> 0 Then
                         bAutoEffectStateAB(ind, i) = bAutoEffectReverseAB(ind, i)
                         AutoEff = _PedalAutoFxIndex(ind, i)
@@ -376,7 +376,7 @@ Partial Public Class frmEmulator
             If bPedalModeisA(PedalNum) Then
 
                 'Channel A
-                If (PedalFlags(PedalNum) And PedalFlag.ReverseA) Then
+                If (PedalFlags(PedalNum) And PedalFlag.AssignedA) Then
 
                     If _PedalAdcValNow(PedalNum) <= PedalActiveMin(PedalNum) Then
                         i = _PedalCcMin(PedalNum, 0)
@@ -398,13 +398,13 @@ Partial Public Class frmEmulator
             End If
 
             'Only process B if mode is B or KeyGroup is set
-            If (Not bPedalModeisA(PedalNum)) Or ((PedalFlags(PedalNum) And PedalFlag.KeyGroup) <> 0) Then
+            If (Not bPedalModeisA(PedalNum)) Or ((PedalFlags(PedalNum) And PedalFlag.AssignedDual) <> 0) Then
                 'Channel B
-                If (PedalFlags(PedalNum) And PedalFlag.ReverseB) <> 0 Then
+                If (PedalFlags(PedalNum) And PedalFlag.AssignedB) <> 0 Then
 
                     ' With KeyGroup set and both channels on one controller, B copies A and sets
                     ' no PedalB flag, so no second message is sent for the shared controller.
-                    If ((PedalFlags(PedalNum) And PedalFlag.KeyGroup) <> 0) And (CtrlIndexA = CtrlIndexB) Then
+                    If ((PedalFlags(PedalNum) And PedalFlag.AssignedDual) <> 0) And (CtrlIndexA = CtrlIndexB) Then
                         _CtrlValueNow(CtrlIndexB) = _CtrlValueNow(CtrlIndexA)
                     Else
                         If _PedalAdcValNow(PedalNum) <= PedalActiveMin(PedalNum) Then
@@ -700,19 +700,19 @@ Partial Public Class frmEmulator
         Width = MinimumSize.Width
 
         'Hide vscrollbars if buttons mode
-        If PedalFlags(1) And PedalFlag.ButtonMode Then
+        If PedalFlags(1) And PedalFlag.IsBS2 Then
             labPedal1A.Text = "BS-2"
             scrPedal1.Visible = False
             labUp1.Visible = True
             labDown1.Visible = True
         End If
-        If PedalFlags(2) And PedalFlag.ButtonMode Then
+        If PedalFlags(2) And PedalFlag.IsBS2 Then
             labPedal2A.Text = "BS-2"
             scrPedal2.Visible = False
             labUp2.Visible = True
             labDown2.Visible = True
         End If
-        If (PedalFlags(1) Or PedalFlags(2)) And PedalFlag.ButtonMode Then
+        If (PedalFlags(1) Or PedalFlags(2)) And PedalFlag.IsBS2 Then
             labArrowUp.Visible = True
             labArrowDown.Visible = True
         Else

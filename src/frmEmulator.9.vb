@@ -101,6 +101,49 @@ Partial Public Class frmEmulator
         Config = 3
     End Enum
 
+    ''' <summary>
+    ''' The layout action codes that SetLED reads from a switch's action nibble.
+    ''' </summary>
+    Private Enum ActStatus As Byte
+        NoAction = 0
+        ChangePatch = 1
+        SelectPatch = 2
+        PrevNextPatch = 3
+        SelectBank = 5
+        ToggleEffect = 6
+        UpDown = 7
+    End Enum
+
+    ''' <summary>
+    ''' Offsets in the 32-byte effect record.
+    ''' </summary>
+    Private Enum EffectOffsets
+        efToggle = 17
+        efLEDRed = 18
+        efTempoFsActualNum = 21
+        efLEDON_Color = 22
+    End Enum
+
+    ''' <summary>
+    ''' A value of the effect type byte beyond the four that the editor writes (select, toggle,
+    ''' momentary, toggle-momentary).
+    ''' </summary>
+    Private Enum EffSettingsFlags As Byte
+        TempoTime = 4
+    End Enum
+
+    ''' <summary>
+    ''' Offsets in the 70-byte stepper record: the flags, the CC mode's upper limit and start
+    ''' value, and the message mode's step count and start step.
+    ''' </summary>
+    Private Enum StepOffsets
+        tpToggle = 17
+        tpRange_up = 22
+        tpRange_lo = 24
+        tpFsLockToggle_off = 31
+        tpFsLockToggle_on = 33
+    End Enum
+
     Private Sub EmuShowFswAction(lab As RoundedLabel, ind As Byte, bIsFswA As Boolean)
         Dim EmuFswData As Byte
         Dim EmuFswAction As Byte

@@ -63,7 +63,6 @@ Partial Public Class frmEmulator
     'pressed Fsw for hold timer
 
     'effect list (which effects are active/bypassed)
-    Private Const UBOUND_EFFECT As Integer = 12
 
     'stepper list (where the stepper is on (CC value))
     Private Const UBOUND_STEPPER As Integer = 3

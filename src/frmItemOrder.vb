@@ -18,6 +18,16 @@ Public Class frmItemOrder
     End Enum
 
     ''' <summary>
+    ''' Indexes into DataGlobal: the pedal types (2 bytes a pedal, 6 a model), the page up/down
+    ''' bits (one byte a model) and the 16 LCD abbreviation slots.
+    ''' </summary>
+    Private Enum DataGlobalIndex
+        PedFsw = 48
+        FswPage = 78
+        SceneCurrent = 91
+    End Enum
+
+    ''' <summary>
     ''' Set once in Load and read on OK to pick the Move routine. When it is Effects, list index 0
     ''' (the Tap effect) is locked: it cannot be dragged, moved by the arrows or used as a drop
     ''' target.

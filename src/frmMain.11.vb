@@ -367,7 +367,7 @@ Partial Public Class frmMain
             ' Byte 21 names the second (press-count) effect, with 255 meaning none. Case 255 comes
             ' first, so "none" is never decremented. Example: removing effect 4 turns a reference
             ' to 4 into 255 and a reference to 7 into 6, and leaves 2 as it is.
-            Select Case DataEffect(21 + j * 32)
+            Select Case CInt(DataEffect(21 + j * 32))
                 Case 255
                 Case ind
                     SetData(SettingsType.Effects, 21 + j * 32, CByte(255))
@@ -379,7 +379,7 @@ Partial Public Class frmMain
         For j As Integer = 0 To DataCtrl(0) - 1
             ' Controller records are 24 bytes, and byte 23 references an effect. It is renumbered
             ' the same way.
-            Select Case DataCtrl(23 + j * 24)
+            Select Case CInt(DataCtrl(23 + j * 24))
                 Case 255
                 Case ind
                     SetData(SettingsType.Controller, 23 + j * 24, CByte(255))
@@ -393,7 +393,7 @@ Partial Public Class frmMain
         Dim ctMaxEffectGroups As Byte = 8
         For k As Byte = 0 To ctMaxEffectGroups Step ctMaxEffectGroups
             For l As Integer = 0 To ctMaxEffectGroups - 1
-                Select Case DataGlobal(91 + l + k)
+                Select Case CInt(DataGlobal(91 + l + k))
                     Case 255
                     Case ind
                         ' The matching entry is dropped by moving every earlier entry up one place

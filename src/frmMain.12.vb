@@ -154,7 +154,7 @@ Partial Public Class frmMain
         MsgToRemove = lstEffectOn.SelectedIndex
         If MsgToRemove < 0 Or MsgToRemove > 255 Then Exit Sub
         Select Case ConfirmMsgDelete(lstEffectOn, My.Computer.Keyboard.CtrlKeyDown)
-            Case ConfirmDeleteEnum.No 'Message selectect & "No"chosen:Do nothing
+            Case ConfirmDeleteEnum.None 'Message selectect & "No"chosen:Do nothing
                 Exit Sub
             Case ConfirmDeleteEnum.All 'Message selected & ALL chosen: Delete ALL
                 ' Only the size is cleared. The bytes past it stay as they were and are treated as
@@ -175,7 +175,7 @@ Partial Public Class frmMain
                 Next
         End Select
         ' The same list position is passed so the selection lands next to the removed message.
-        ShowMsgList(lstEffectOn, modSettingsData.SettingsType.Effects, 1, EffectIndexNow, MsgToRemove)
+        ShowMsgList(lstEffectOn, SettingsType.Effects, 1, EffectIndexNow, MsgToRemove)
         EnableMessageControls(SettingsType.Effects)
         ShowNoMsgWarning(SettingsType.Effects)
         CheckValidAxeFxAndCc()
@@ -260,7 +260,7 @@ Partial Public Class frmMain
         MsgToRemove = lstEffectOff.SelectedIndex
         If MsgToRemove < 0 Or MsgToRemove > 255 Then Exit Sub
         Select Case ConfirmMsgDelete(lstEffectOff, My.Computer.Keyboard.CtrlKeyDown)
-            Case ConfirmDeleteEnum.No 'Message selectect & "No"chosen:Do nothing
+            Case ConfirmDeleteEnum.None 'Message selectect & "No"chosen:Do nothing
                 Exit Sub
             Case ConfirmDeleteEnum.All 'Message selected & ALL chosen: Delete ALL
                 MsgEffectSize(0, EffectIndexNow) = 0
@@ -273,7 +273,7 @@ Partial Public Class frmMain
                     MsgEffectData(0, EffectIndexNow, v) = MsgEffectData(0, EffectIndexNow, v + ThisMsgLength)
                 Next
         End Select
-        ShowMsgList(lstEffectOff, modSettingsData.SettingsType.Effects, 0, EffectIndexNow, MsgToRemove)
+        ShowMsgList(lstEffectOff, SettingsType.Effects, 0, EffectIndexNow, MsgToRemove)
         EnableMessageControls(SettingsType.Effects)
         ShowNoMsgWarning(SettingsType.Effects)
 
@@ -357,7 +357,7 @@ Partial Public Class frmMain
         If lstStepperMsgIndex.SelectedIndex >= 0 And StepperIndexNow >= 0 Then
             ' This shows the messages stored for the selected step. The index is 0 based, while
             ' the list shows 1 upward.
-            modMessages.ShowMsgList(lstStepperMessages, modSettingsData.SettingsType.Steppers, lstStepperMsgIndex.SelectedIndex, StepperIndexNow, 0)
+            modMessages.ShowMsgList(lstStepperMessages, SettingsType.Steppers, lstStepperMsgIndex.SelectedIndex, StepperIndexNow, 0)
         Else
             lstStepperMessages.Items.Clear()
         End If

@@ -603,7 +603,7 @@ Partial Public Class frmMain
         'remove matching settings from the footswitches table
         For j = 0 To 4
             For i = 0 To 2
-                If modSettingsData.DataGlobal(48 + (2 * i) + (6 * j)) = modSettingsData.FswMode.Pedal Then
+                If modSettingsData.DataGlobal(48 + (2 * i) + (6 * j)) = PedalTypeEnum.Controller Then
                     intFswIndex = modSettingsData.GetPedalBaseAddress(modSettingsData.ModelIndexNow, i)
                     If modSettingsData.DataFsw(intFswIndex) = intIndexOld Then
                         ' 255 marks the slot as unassigned so it no longer refers to the removed

@@ -371,11 +371,11 @@ Partial Public Class frmMain
         Next
 
         For p = 0 To 7
-            SetNameForModel(SettingsType.Globals, TbModel.TB1, p, "Page " & (p + 1).ToString, True)
-            SetNameForModel(SettingsType.Globals, TbModel.TB2, p, "Page " & (p + 1).ToString, True)
-            SetNameForModel(SettingsType.Globals, TbModel.TB3, p, "Page " & (p + 1).ToString, True)
-            SetNameForModel(SettingsType.Globals, TbModel.BFC, p, "Page " & (p + 1).ToString, True)
-            SetNameForModel(SettingsType.Globals, TbModel.AX8, p, "Page " & (p + 1).ToString, True)
+            SetNameForModel(SettingsType.Footswitches, TbModel.TB5, p, "Page " & (p + 1).ToString, True)
+            SetNameForModel(SettingsType.Footswitches, TbModel.TB6P, p, "Page " & (p + 1).ToString, True)
+            SetNameForModel(SettingsType.Footswitches, TbModel.TB8, p, "Page " & (p + 1).ToString, True)
+            SetNameForModel(SettingsType.Footswitches, TbModel.TB11P, p, "Page " & (p + 1).ToString, True)
+            SetNameForModel(SettingsType.Footswitches, TbModel.TB12, p, "Page " & (p + 1).ToString, True)
         Next
 
         For f = 640 To 1647

@@ -84,6 +84,12 @@ Partial Public Class frmMain
 		One = 1
 		All = 2
 	End Enum
+	''' <summary>
+	''' Bits of the effect type byte (offset 17 of an effect record).
+	''' </summary>
+	Private Enum EffectModeFlag As Byte
+		Momentary = 2
+	End Enum
 
 #End Region
 

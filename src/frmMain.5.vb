@@ -395,8 +395,8 @@ Partial Public Class frmMain
     Private Sub FswMenuA(lab As Label)
 
         ' True reads the main action and data; False, as in FswMenuB, reads the hold action.
-        Dim FswActionNow As Byte = CByte(GetFswLayoutAction(LastClickedFswIndex, True))
-        Dim FswDataNow As Byte = GetFswLayoutData(LastClickedFswIndex, True)
+        Dim FswActionNow As Byte = CByte(GetFswLayoutAction(CByte(LastClickedFswIndex), True))
+        Dim FswDataNow As Byte = GetFswLayoutData(CByte(LastClickedFswIndex), True)
 
         Dim bShowMenuANow As Boolean = True
 
@@ -410,7 +410,7 @@ Partial Public Class frmMain
         If bDefault = False Then
             mnuFswPatch.Visible = False
             mnuFswRemoveOverride.Visible = True
-            FswOvrIndex = FswOvrAddress(LastClickedFswIndex)
+            FswOvrIndex = FswOvrAddress(CByte(LastClickedFswIndex))
             ' In override mode, Remove Override is enabled only when flag &H40 at block + 1 marks
             ' the main action as overridden. FswMenuB tests &H80 for the hold side.
             If FswOvrIndex = -1 Then
@@ -427,7 +427,7 @@ Partial Public Class frmMain
         Else
             ' The page LED menu is offered only for the defaults and is hidden while editing an
             ' override.
-            mnuFswPageLed.Enabled = PageLedOK(CType(FswActionNow, FswAction), FswDataNow, IsPedalFsw(CType(ModelIndexNow, TbModel), LastClickedFswIndex))
+            mnuFswPageLed.Enabled = PageLedOK(CType(FswActionNow, FswAction), FswDataNow, IsPedalFsw(CType(ModelIndexNow, TbModel), CByte(LastClickedFswIndex)))
         End If
 
         ' Action codes, as GetMenuItem maps them: 0 none, 1 patch, 2 and 3 bank patch, 4 patch
@@ -506,7 +506,7 @@ Partial Public Class frmMain
             Next
 
             'Disable some colours if not a pedal
-            If IsPedalFsw(CType(ModelIndexNow, TbModel), LastClickedFswIndex) = False Then
+            If IsPedalFsw(CType(ModelIndexNow, TbModel), CByte(LastClickedFswIndex)) = False Then
                 ' Switches that are not pedals offer only red, green and yellow.
                 mnuFswPageLedBlue.Visible = False
                 mnuFswPageLedCyan.Visible = False
@@ -569,7 +569,7 @@ Partial Public Class frmMain
         If bDefault = False Then
             mnuFswRemoveOverride.Visible = True
             mnuFswRemoveOverride.Enabled = False
-            FswOvrIndex = GetOvrBlockAddress(CType(ModelIndexNow, TbModel), 8, LastClickedPedalIndex, OvrIndexNow)
+            FswOvrIndex = GetOvrBlockAddress(CType(ModelIndexNow, TbModel), 8, CByte(LastClickedPedalIndex), OvrIndexNow)
             ' The up switch is tested against &H40 and the down switch against &H80, matching the
             ' pedal B and A flags used in the controller path.
             If FswOvrIndex = -1 Then
@@ -642,7 +642,7 @@ Partial Public Class frmMain
         If bDefault = False Then
             mnuFswPatch2nd.Visible = False
             mnuFswRemoveOverride2nd.Visible = True
-            FswOvrIndex = FswOvrAddress(LastClickedFswIndex)
+            FswOvrIndex = FswOvrAddress(CByte(LastClickedFswIndex))
             If FswOvrIndex = -1 Then
                 'No override for this fsw
                 mnuFswRemoveOverride2nd.Enabled = False
@@ -656,11 +656,11 @@ Partial Public Class frmMain
         End If
 
         ' get old action and data
-        ActionOld = CByte(GetFswLayoutAction(LastClickedFswIndex, True))
+        ActionOld = CByte(GetFswLayoutAction(CByte(LastClickedFswIndex), True))
         ' Old is the switch's main action and Now its hold action.
-        DataOld = GetFswLayoutData(LastClickedFswIndex, True)
-        ActionNow = CByte(GetFswLayoutAction(LastClickedFswIndex, False))
-        DataNow = GetFswLayoutData(LastClickedFswIndex, False)
+        DataOld = GetFswLayoutData(CByte(LastClickedFswIndex), True)
+        ActionNow = CByte(GetFswLayoutAction(CByte(LastClickedFswIndex), False))
+        DataNow = GetFswLayoutData(CByte(LastClickedFswIndex), False)
 
         Select Case ActionNow
             Case 2, 3, 6, 7, 8

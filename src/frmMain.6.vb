@@ -291,9 +291,9 @@ Partial Public Class frmMain
             ' effect types trigger validation.
             If (newFsw(0) And 15) = 6 Then
                 Select Case DataEffect(17 + (newFsw(1) * 32))
-                    Case CByte(EffectType.Momentary)
+                    Case CByte(EffectFswType.MomentaryFsw)
                         ValidateMomentaryEffect(newFsw(1), False, False, True)
-                    Case CByte(EffectType.AlwaysOn)
+                    Case CByte(EffectFswType.ToggleMomentaryFsw)
                         ValidateMomentaryEffect(newFsw(1), True, False, True)
                 End Select
             End If
@@ -350,7 +350,7 @@ Partial Public Class frmMain
                                     Case FswAction.None
                                         ' the override would get the same as the default -> do nothing
 
-                                    Case FswAction.Patch, FswAction.PageFunction, FswAction.BankFunction, FswAction.Stepper
+                                    Case FswAction.PatchNumber, FswAction.PageFunction, FswAction.BankFunction, FswAction.StepperDown, FswAction.StepperUp
                                         If (DataOverride(ovrAddress + 1) And 128) Then
                                             ' there is a B override -> the A override can be updated
                                             SetData(SettingsType.Override, ovrAddress + 1, CType(DataOverride(ovrAddress + 1) And 63 Or 128, Byte))
@@ -484,7 +484,7 @@ Partial Public Class frmMain
                     ' the action for a/b is the same as for b -> remove action B override
                     ovrNewData(0) = ActionID
                     ovrNewData(2) = 0
-                ElseIf ActionID = FswAction.PedalBStomp And (DataEffect(17 + (DataByte * 32)) And CByte(EffectModeFlag.Momentary)) <> 0 Then
+                ElseIf ActionID = FswAction.Effect And (DataEffect(17 + (DataByte * 32)) And CByte(EffectModeFlag.Momentary)) <> 0 Then
                     ' stomp override with momentary effect
                     If ovrNewData(0) >> 4 Then
                         ' fsw a action is Pedal B stomp -> word force
@@ -618,12 +618,12 @@ Partial Public Class frmMain
 
         ' This runs on the composed bytes even when the block was just deleted, so an effect
         ' referenced by action A is revalidated whenever A is PedalBStomp.
-        If (ovrNewData(0) And 15) = FswAction.PedalBStomp Then
+        If (ovrNewData(0) And 15) = FswAction.Effect Then
             ' the action is stomp -> check momentary settings
-            Select Case CType(DataEffect(17 + (ovrNewData(1) * 32)), EffectType)
-                Case EffectType.Momentary
+            Select Case CType(DataEffect(17 + (ovrNewData(1) * 32)), EffectFswType)
+                Case EffectFswType.MomentaryFsw
                     ValidateMomentaryEffect(ovrNewData(1), False, False, False)
-                Case EffectType.AlwaysOn
+                Case EffectFswType.ToggleMomentaryFsw
                     ValidateMomentaryEffect(ovrNewData(1), True, False, False)
 
             End Select

@@ -130,7 +130,7 @@ Partial Public Class frmMain
                 lstPatchNumber.SelectedIndex = d Mod 10
                 tabMain.SelectedTab = tabPatches
 
-            Case FswAction.BankChange
+            Case FswAction.BankFunction
                 ' Only 0 to 24 are taken as a bank index (25 banks, A to Y). Larger BankChange
                 ' values leave the view unchanged.
                 If Not d > 24 Then
@@ -172,9 +172,9 @@ Partial Public Class frmMain
         m = sender
 
         If LastClickedWasFsw Then
-            AssignFsw(LastClickedFswIndex, FswAction.Patch, CByte(m.Tag), True, True)
+            AssignFsw(LastClickedFswIndex, FswAction.PatchNumber, CByte(m.Tag), True, True)
         Else
-            AssignPedalBS2(LastClickedPedalIndex, FswAction.Patch, CByte(m.Tag), LastClickedPedalA)
+            AssignPedalBS2(LastClickedPedalIndex, FswAction.PatchNumber, CByte(m.Tag), LastClickedPedalA)
         End If
 
     End Sub
@@ -246,9 +246,9 @@ Partial Public Class frmMain
         m = sender
 
         If LastClickedWasFsw Then
-            AssignFsw(LastClickedFswIndex, FswAction.PatchBankFunction, CByte(m.Tag), True, True)
+            AssignFsw(LastClickedFswIndex, FswAction.PatchFunction, CByte(m.Tag), True, True)
         Else
-            AssignPedalBS2(LastClickedPedalIndex, FswAction.PatchBankFunction, CByte(m.Tag), LastClickedPedalA)
+            AssignPedalBS2(LastClickedPedalIndex, FswAction.PatchFunction, CByte(m.Tag), LastClickedPedalA)
         End If
 
     End Sub
@@ -495,9 +495,9 @@ Partial Public Class frmMain
         m = sender
 
         If LastClickedWasFsw Then
-            AssignFsw(LastClickedFswIndex, FswAction.BankChange, CByte(m.Tag), True, True)
+            AssignFsw(LastClickedFswIndex, FswAction.BankFunction, CByte(m.Tag), True, True)
         Else
-            AssignPedalBS2(LastClickedPedalIndex, FswAction.BankChange, CByte(m.Tag), LastClickedPedalA)
+            AssignPedalBS2(LastClickedPedalIndex, FswAction.BankFunction, CByte(m.Tag), LastClickedPedalA)
         End If
 
     End Sub
@@ -514,9 +514,9 @@ Partial Public Class frmMain
         m = sender
 
         If LastClickedWasFsw Then
-            AssignFsw(LastClickedFswIndex, FswAction.BankChange, CByte(m.Tag), True, True)
+            AssignFsw(LastClickedFswIndex, FswAction.BankFunction, CByte(m.Tag), True, True)
         Else
-            AssignPedalBS2(LastClickedPedalIndex, FswAction.BankChange, CByte(m.Tag), LastClickedPedalA)
+            AssignPedalBS2(LastClickedPedalIndex, FswAction.BankFunction, CByte(m.Tag), LastClickedPedalA)
         End If
 
     End Sub
@@ -535,9 +535,9 @@ Partial Public Class frmMain
         m = sender
 
         If LastClickedWasFsw Then
-            AssignFsw(LastClickedFswIndex, FswAction.PageChange, CByte(m.Tag), True, True)
+            AssignFsw(LastClickedFswIndex, FswAction.PageFunction, CByte(m.Tag), True, True)
         Else
-            AssignPedalBS2(LastClickedPedalIndex, FswAction.PageChange, CByte(m.Tag), LastClickedPedalA)
+            AssignPedalBS2(LastClickedPedalIndex, FswAction.PageFunction, CByte(m.Tag), LastClickedPedalA)
         End If
 
     End Sub
@@ -721,7 +721,7 @@ Partial Public Class frmMain
         a = GetPageLedBaseAddress(ModelIndexNow, PageIndexNow)
         ' The warning is shown only for these model and switch-value pairs. Both bytes are cleared
         ' either way.
-        If (((ModelIndexNow = TbModel.MFC7) And (DataFsw(a) = &HB)) Or ((ModelIndexNow = TbModel.MFC3) And (DataFsw(a) = &H6))) Then WarnPedalPageLedOff()
+        If (((ModelIndexNow = TbModel.TB11P) And (DataFsw(a) = &HB)) Or ((ModelIndexNow = TbModel.TB6P) And (DataFsw(a) = &H6))) Then WarnPedalPageLedOff()
 
         DataFsw(a) = 0
         DataFsw(a + 1) = 0
@@ -763,7 +763,7 @@ Partial Public Class frmMain
                 lstPatchNumber.SelectedIndex = D Mod 10
                 tabMain.SelectedTab = tabPatches
 
-            Case FswAction.BankChange
+            Case FswAction.BankFunction
                 If Not D > 24 Then
                     lstPatchBank.SelectedIndex = D
                     tabMain.SelectedTab = tabPatches
@@ -795,7 +795,7 @@ Partial Public Class frmMain
 
         m = sender
         ' The Tag holds the patch number; False writes the second slot.
-        AssignFsw(LastClickedFswIndex, FswAction.Patch, CByte(m.Tag), False, True)
+        AssignFsw(LastClickedFswIndex, FswAction.PatchNumber, CByte(m.Tag), False, True)
     End Sub
 
 #Region "designer code"

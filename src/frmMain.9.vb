@@ -80,7 +80,7 @@ Partial Public Class frmMain
             Next
             If Not bEmpty Then
                 ' Delete this override
-                DeleteOverrideGroup(CByte(n))
+                DeleteOverrideGroup(CByte(n), False)
                 ' If no more then select default foot switches
                 If DataOverride(0) = 0 Then optFswDefault.Checked = True
             End If
@@ -297,9 +297,9 @@ Partial Public Class frmMain
                 Select Case DataPatch(31 + i * 28)
                     Case SettingCode.None
                         If (frmAllPatches_PatchReselectFrom And frmAllPatches_PatchReselectEnum.SetReset) <> 0 Then bSetPatch = True
-                    Case SettingCode.Backtrack
+                    Case SettingCode.PatchBacktrack
                         If (frmAllPatches_PatchReselectFrom And frmAllPatches_PatchReselectEnum.SetBacktrack) <> 0 Then bSetPatch = True
-                    Case SettingCode.ToggleEffect
+                    Case SettingCode.PatchEffect
                         If (frmAllPatches_PatchReselectFrom And frmAllPatches_PatchReselectEnum.SetEffect) <> 0 Then bSetPatch = True
                     Case Is <= 249
                         If (frmAllPatches_PatchReselectFrom And frmAllPatches_PatchReselectEnum.SetToggle) <> 0 Then bSetPatch = True
@@ -353,7 +353,7 @@ Partial Public Class frmMain
     Private Sub OptPatchBack_CheckedChanged(sender As Object, e As EventArgs) Handles optPatchBack.CheckedChanged
 
         If DirectCast(sender, RadioButton).Checked Then
-            SetData(SettingsType.Patches, 31 + PatchIndexNow * 28, SettingCode.Backtrack)
+            SetData(SettingsType.Patches, 31 + PatchIndexNow * 28, SettingCode.PatchBacktrack)
             SetData(SettingsType.Patches, 32 + PatchIndexNow * 28, SettingCode.None)
             ShowPatchTab()
         End If
@@ -455,7 +455,7 @@ Partial Public Class frmMain
                 p = GetNameIndex(SettingsType.Effects, sEffectName)
                 ' An unknown name leaves the patch unchanged and skips the refresh.
                 If p < 0 Then Exit Sub
-                SetData(SettingsType.Patches, 31 + PatchIndexNow * 28, SettingCode.ToggleEffect)
+                SetData(SettingsType.Patches, 31 + PatchIndexNow * 28, SettingCode.PatchEffect)
                 SetData(SettingsType.Patches, 32 + PatchIndexNow * 28, CByte(p))
             Else
                 ' The picker closed with no name. If no effect is stored, the reselect falls back

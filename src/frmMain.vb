@@ -14,7 +14,6 @@ Partial Public Class frmMain
   ''' fixed by Windows, so renumbering it stops the match. The filter sees messages for every window
   ''' on the UI thread, not only this form.
   ''' </summary>
-  Private Const WM_KEYDOWN As Int32 = &H100
   ''' <summary>
   ''' Left mouse-down is seen by the filter before the control under the cursor gets it. If
   ''' PreFilterMessage returns True, the message is swallowed and the control never receives the

@@ -9,7 +9,6 @@ Partial Public Class frmMessages
     ''' space gives 16, and CR and LF give 17 and 18. InStr returns 0 when the character is absent,
     ''' so any result of 0 means an invalid character.
     ''' </summary>
-    Private Const sValid As String = "0123456789ABCDEF " & vbCrLf
 
     Private Sub DecodeHex(ByVal bStopAtCaret As Boolean)
         'From txtSysEx.text, convert hex pairs into byte values and store in SysExMsgData()
@@ -515,7 +514,7 @@ Partial Public Class frmMessages
     Private Sub labCcNumber6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles labCcNumber6.Click
         'Select RPN/NRPN tab
 
-        tabMsgMIDI.SelectedIndex = tabMsgMidiPages.Rpn
+        tabMsgMIDI.SelectedIndex = TabPages.MidiRPN
     End Sub
 
     Private Sub tabMsg_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabMsg.SelectedIndexChanged
@@ -523,7 +522,7 @@ Partial Public Class frmMessages
 
         CalcFreeSpace()
         ' Each tab has its own OK/Cancel pair, so Enter and Esc act on the visible pair.
-        If tabMsg.SelectedIndex = tabMsgPages.Midi Then
+        If tabMsg.SelectedIndex = TabPages.MainMIDI Then
             Me.AcceptButton = butOk
             Me.CancelButton = butCancel
         Else
@@ -548,7 +547,7 @@ Partial Public Class frmMessages
     Private Sub CalcFreeSpace()
         'Display remaining free space for the selected message type
 
-        If tabMsg.SelectedIndex = tabMsgPages.Midi Then
+        If tabMsg.SelectedIndex = TabPages.MainMIDI Then
             Dim nBytes As Integer
             Select Case tabMsgMIDI.SelectedIndex
                 Case 0

@@ -573,11 +573,10 @@ Public Class frmMsgBox
     ''' </summary>
     Private Function HtmlTextIsSelected() As Boolean
         Try
-            Dim myIHTMLDocument2 As mshtml.IHTMLDocument2 = CType( _
-            htmMsg.Document.DomDocument, mshtml.IHTMLDocument2)
-            Dim myIHTMLSelectionObject As mshtml.IHTMLSelectionObject = myIHTMLDocument2.selection
+            Dim myIHTMLDocument2 As Object = htmMsg.Document.DomDocument
+            Dim myIHTMLSelectionObject As Object = myIHTMLDocument2.selection
             If myIHTMLSelectionObject Is Nothing Then Return False
-            Dim myIHTMLTxtRange As mshtml.IHTMLTxtRange = CType(myIHTMLSelectionObject.createRange, mshtml.IHTMLTxtRange)
+            Dim myIHTMLTxtRange As Object = myIHTMLSelectionObject.createRange
             If myIHTMLTxtRange Is Nothing Then Return False
             If Trim(myIHTMLTxtRange.text) = "" Then Return False
 

@@ -97,10 +97,10 @@ Module modFootswitches
                 Dim yA As Integer = FswLayoutNow((FswIndex * 3)) And &HF
                 Dim yD As Byte = FswLayoutNow((FswIndex * 3) + 1)
                 Select Case yA
-                    Case FswAction.EffectFunction
+                    Case FswAction.Effect
                         ' Effect records are 32 bytes, and offset &H11 holds the effect type.
                         Select Case DataEffect(&H11 + yD * 32)
-                            Case EffectType.ToggleTrigger, EffectType.MomentaryTrigger
+                            Case EffectFswType.ToggleMomentaryFsw, EffectFswType.MomentaryFsw
                                 bIsMomTog = True
                         End Select
                 End Select
@@ -108,7 +108,7 @@ Module modFootswitches
         End If
         lab.Text = GetFswDesc(yAction, yData)
         Select Case yAction
-            Case FswAction.PatchFunction
+            Case FswAction.PatchNumber
                 Select Case ShowType
                     Case FswDisplay.ShowDefault
                         lab.RoundedBackColor = clrPatchOn
@@ -125,7 +125,7 @@ Module modFootswitches
                             lab.RoundedBackColor = clrNotOverridable
                         End If
                 End Select
-            Case FswAction.PatchScroll, FswAction.PatchStepperDown
+            Case FswAction.PatchBank, FswAction.PatchBankChange
                 Select Case ShowType
                     Case FswDisplay.ShowDefault
                         lab.RoundedBackColor = clrPatchOn
@@ -139,12 +139,12 @@ Module modFootswitches
                         Else
                             lab.RoundedBackColor = clrNotOverridable
                         End If
-                        If yAction = FswAction.PatchStepperDown Then
+                        If yAction = FswAction.PatchBankChange Then
                             lab.Text &= "*"
                             bIsScrolling = &H4
                         End If
                 End Select
-            Case FswAction.PatchStepperUp
+            Case FswAction.PatchFunction
                 Select Case ShowType
                     Case FswDisplay.ShowDefault
                         lab.RoundedBackColor = clrPatchOn
@@ -170,7 +170,7 @@ Module modFootswitches
                             lab.RoundedBackColor = clrNotOverridden
                         End If
                 End Select
-            Case FswAction.EffectFunction
+            Case FswAction.Effect
                 Select Case ShowType
                     Case FswDisplay.ShowDefault
                         lab.RoundedBackColor = clrEffectOn
@@ -235,14 +235,14 @@ Module modFootswitches
     End Function
 
     ''' <summary>
-    ''' Maps a control tag to a switch index per model. For TB3/TB6, tag 10 gives 5, tag 8 gives 4
-    ''' and tag 12 gives 6. For TB6P, tag 8 gives 5. For TB11P, tag 7 gives 6. Tags must be numeric
+    ''' Maps a control tag to a switch index per model. For TB5/TB6P, tag 10 gives 5, tag 8 gives 4
+    ''' and tag 12 gives 6. For TB8, tag 8 gives 5. For TB11P, tag 7 gives 6. Tags must be numeric
     ''' within 0–255, and for the models that subtract 1, tag 0 underflows the Byte and throws.
     ''' </summary>
     Function CalcFswNumber(sTag As String) As Byte
         Dim iFsw As Byte = CByte(sTag)
         Select Case ModelIndexNow
-            Case TbModel.TB3, TbModel.TB6
+            Case TbModel.TB5, TbModel.TB6P
                 iFsw -= 1
                 If iFsw <= 4 Then
                     Return iFsw
@@ -252,7 +252,7 @@ Module modFootswitches
                     Return 6
                 End If
                 Return CByte(iFsw - 4)
-            Case TbModel.TB6P
+            Case TbModel.TB8
                 iFsw -= 1
                 If iFsw <= 4 Then
                     Return iFsw
@@ -427,15 +427,15 @@ Module modFootswitches
         ' Bit &H7F strips the "and" flag that B data may carry.
         Dim yData As Byte = yFswData And &H7F
         Select Case yFswAction
-            Case FswAction.PatchFunction
+            Case FswAction.PatchNumber
                 Return "Patch " & yData.ToString()
-            Case FswAction.PatchScroll, FswAction.PatchStepperDown
+            Case FswAction.PatchBank, FswAction.PatchBankChange
                 ' Scroll data holds the bank in the tens and the patch in the units, so 23 shows
                 ' as "Patch C3" in override info.
                 Dim yBank As Byte = CByte(yFswData \ 10)
-                If bOvrInfo Then Return "Patch " & Chr(65 + yBank) & CByte(yFswData Mod 10).ToString() & IIf(yFswAction = FswAction.PatchStepperDown, "*", "").ToString()
-                Return GetName(SettingsType.Patches, CByte(yBank * 10) + CByte(yFswData Mod 10)) & IIf(yFswAction = FswAction.PatchStepperDown, "*", "").ToString()
-            Case FswAction.PatchStepperUp
+                If bOvrInfo Then Return "Patch " & Chr(65 + yBank) & CByte(yFswData Mod 10).ToString() & IIf(yFswAction = FswAction.PatchBankChange, "*", "").ToString()
+                Return GetName(SettingsType.Patches, CByte(yBank * 10) + CByte(yFswData Mod 10)) & IIf(yFswAction = FswAction.PatchBankChange, "*", "").ToString()
+            Case FswAction.PatchFunction
                 Select Case yData
                     Case 2
                         Return "Backtrack"
@@ -467,7 +467,7 @@ Module modFootswitches
                     Case Else
                         Return "Unknown"
                 End Select
-            Case FswAction.EffectFunction
+            Case FswAction.Effect
                 Dim sGroup As String = ""
                 ' A nonzero group byte at offset 22 of the effect record shows as a letter, with 1
                 ' shown as "A".
@@ -508,7 +508,7 @@ Module modFootswitches
         Dim testData As Byte
         Dim bIsActnA As Boolean
         Dim OverBase As Integer
-        For model As Byte = 0 To TbModel.TB15
+        For model As Byte = 0 To TbModel.Max
             For page As Byte = 0 To 7
                 For fsw As Byte = 0 To GetFswCount(CType(model, TbModel)) - 1
                     xFswBase = GetFswBaseAddress(CType(model, TbModel), page, fsw)
@@ -543,7 +543,7 @@ Module modFootswitches
                     ' For B actions above PatchStepperUp, bit &H80 of the B data is the "and"
                     ' flag. It is masked off before comparing and put back after the decrement.
                     ' For example, &H85 with range 3..3 becomes &H84.
-                    If CByte(GetFswDefaultAction(CType(model, TbModel), page, fsw, False)) <= FswAction.PatchStepperUp Then bIsActnA = True Else bIsActnA = False
+                    If CByte(GetFswDefaultAction(CType(model, TbModel), page, fsw, False)) <= FswAction.PatchFunction Then bIsActnA = True Else bIsActnA = False
                     testActn = CByte(GetFswDefaultAction(CType(model, TbModel), page, fsw, False))
                     If testActn >= CByte(DefActionMin) And testActn <= CByte(DefActionMax) Then
                         testData = GetFswDefaultData(CType(model, TbModel), page, fsw, False)
@@ -574,9 +574,9 @@ Module modFootswitches
         Dim testActn As Byte
         Dim testData As Byte
         Dim bIsActnA As Boolean
-        For model As Byte = 0 To TbModel.TB15
+        For model As Byte = 0 To TbModel.Max
             For ped As Byte = 1 To 2
-                If DataGlobal((&H30 + ped * 2 + model * 6)) = ControllerUse.FswPedal Then
+                If DataGlobal((&H30 + ped * 2 + model * 6)) = PedalTypeEnum.BS2 Then
                     ' 1648 is &H670, the same pedal table base used elsewhere, with 3 bytes per
                     ' pedal and 12 per model.
                     xFswBase = 1648 + ped * 3 + model * 12
@@ -595,7 +595,7 @@ Module modFootswitches
                         End If
                     End If
 
-                    If CByte(DataFsw((0 + xFswBase)) >> 4) <= FswAction.PatchStepperUp Then bIsActnA = True Else bIsActnA = False
+                    If CByte(DataFsw((0 + xFswBase)) >> 4) <= FswAction.PatchFunction Then bIsActnA = True Else bIsActnA = False
                     testActn = CByte(DataFsw((0 + xFswBase)) >> 4)
                     If testActn >= CByte(DefActionMin) And testActn <= CByte(DefActionMax) Then
                         testData = DataFsw((2 + xFswBase))
@@ -629,17 +629,17 @@ Module modFootswitches
         Dim OverBase As Integer
         Dim TmpBase As Integer
         If bCheckDefaultFsw Then
-            For modl As Byte = 0 To CType(TbModel.TB15, Byte)
+            For modl As Byte = 0 To CType(TbModel.Max, Byte)
                 For page As Byte = 0 To 7
                     For fsw As Byte = 1 To CByte(GetFswCount(CType(modl, TbModel)))
                         xFswBase = CInt(GetFswBaseAddress(CType(modl, TbModel), page, fsw))
-                        If (DataFsw((0 + xFswBase)) And &HF) = CType(FswAction.EffectFunction, Byte) AndAlso DataFsw((1 + xFswBase)) = FxIndex Then
+                        If (DataFsw((0 + xFswBase)) And &HF) = CType(FswAction.Effect, Byte) AndAlso DataFsw((1 + xFswBase)) = FxIndex Then
                             Select Case DataFsw((0 + xFswBase)) >> 4
                                 Case FswAction.None
                                 ' A patch action on B of a switch whose A is this effect is
                                 ' cleared outright. Other B actions are kept but get the "and"
                                 ' flag (&H80).
-                                Case FswAction.PatchFunction To FswAction.PatchStepperUp
+                                Case FswAction.PatchNumber To FswAction.PatchFunction
                                     If bIsTentative Then
                                         xReturn = xReturn Or &H1
                                     Else
@@ -670,7 +670,7 @@ Module modFootswitches
                         ' Both halves are overridden, so A is checked in the row itself. A B
                         ' action of 0 (none) fails the test.
                         Case &HC0
-                            If (DataOverride((2 + TmpBase)) And &HF) = CType(FswAction.EffectFunction, Byte) AndAlso
+                            If (DataOverride((2 + TmpBase)) And &HF) = CType(FswAction.Effect, Byte) AndAlso
                                 DataOverride((3 + TmpBase)) = FxIndex AndAlso
                                 DataOverride((2 + TmpBase)) >> &H4 Then
                                 If (DataOverride((4 + TmpBase)) And &H80) = &H0 Then
@@ -690,7 +690,7 @@ Module modFootswitches
 
                             xFswBase = GetFswBaseAddress(decTb, decPage, decFsw)
 
-                            If (DataFsw((0 + xFswBase)) And &HF) = CType(FswAction.EffectFunction, Byte) AndAlso DataFsw((1 + xFswBase)) = FxIndex AndAlso
+                            If (DataFsw((0 + xFswBase)) And &HF) = CType(FswAction.Effect, Byte) AndAlso DataFsw((1 + xFswBase)) = FxIndex AndAlso
                                 DataOverride((2 + TmpBase)) >> 4 Then
                                 If (DataOverride((4 + TmpBase)) And &H80) = &H0 Then
                                     If bIsTentative Then
@@ -798,7 +798,7 @@ Module modFootswitches
     End Function
 
     Function EffectExistsInLayout(EffectIndex As Byte) As Boolean
-        Return EffectStepperInLayout(EffectIndex, FswAction.EffectFunction)
+        Return EffectStepperInLayout(EffectIndex, FswAction.Effect)
     End Function
 
     ''' <summary>
@@ -824,7 +824,7 @@ Module modFootswitches
         Dim TmpBase As Integer
         Dim tbm As TbModel
         Dim cFsw As Byte
-        For model As Integer = 0 To TbModel.TB15
+        For model As Integer = 0 To TbModel.Max
             tbm = CType(model, TbModel)
             cFsw = GetFswCount(tbm)
             For page As Integer = 0 To 7
@@ -858,7 +858,7 @@ Module modFootswitches
         Dim TmpBase As Integer
         Dim tbm As TbModel
         Dim cFsw As Byte
-        For model As Integer = 0 To TbModel.TB15
+        For model As Integer = 0 To TbModel.Max
             tbm = CType(model, TbModel)
             cFsw = GetFswCount(tbm)
             For ped As Byte = 0 To 2
