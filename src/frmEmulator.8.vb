@@ -210,7 +210,7 @@ Partial Public Class frmEmulator
         ' An empty array adds nothing, not even a line break.
         If syx.Length = 0 Then Exit Sub
         For loc As Integer = 0 To syx.Length - 1
-            SendMidi1(syx(loc), "")
+            MidiAppend(HexPair(syx(loc)))
         Next
         TextAppend("")
     End Sub
@@ -293,9 +293,9 @@ Partial Public Class frmEmulator
         ' The shift to Now must happen before AdcToCc, which reads _PedalAdcValNow.
         _PedalAdcValPrev(ind) = _PedalAdcValNow(ind)
         _PedalAdcValNow(ind) = val
-        ' Nothing is sent unless both the AssignedA and AssignedB bits are set. AdcToCc applies
-        ' the same test.
-        If (PedalFlags(ind) And (PedalFlag.AssignedA Or PedalFlag.AssignedB)) = (PedalFlag.AssignedA Or PedalFlag.AssignedB) Then
+        ' Nothing is sent unless the AssignedA or AssignedB bit is set. AdcToCc applies the same
+        ' test.
+        If (PedalFlags(ind) And (PedalFlag.AssignedA Or PedalFlag.AssignedB)) <> 0 Then
             ctrlA = _PedalCtrlIndex(ind, 0)
             ctrlB = _PedalCtrlIndex(ind, 1)
             scrResult = AdcToCc(ind, ctrlA, ctrlB)
@@ -370,7 +370,7 @@ Partial Public Class frmEmulator
         'Converts ADC values to CC values
         Dim i As Integer
         Dim result As Byte = 0
-        If (PedalFlags(PedalNum) And (PedalFlag.AssignedA Or PedalFlag.AssignedB)) = (PedalFlag.AssignedA Or PedalFlag.AssignedB) Then
+        If (PedalFlags(PedalNum) And (PedalFlag.AssignedA Or PedalFlag.AssignedB)) <> 0 Then
 
             'Only process A if mode is A
             If bPedalModeisA(PedalNum) Then

@@ -604,16 +604,16 @@ Partial Public Class frmMain
         For j = 0 To 4
             For i = 0 To 2
                 If modSettingsData.DataGlobal(48 + (2 * i) + (6 * j)) = PedalTypeEnum.Controller Then
-                    intFswIndex = modSettingsData.GetPedalBaseAddress(modSettingsData.ModelIndexNow, i)
-                    If modSettingsData.DataFsw(intFswIndex) = intIndexOld Then
+                    intFswIndex = modSettingsData.GetPedalBaseAddress(j, i)
+                    If modSettingsData.DataFsw(intFswIndex + 1) = intIndexOld Then
                         ' 255 marks the slot as unassigned so it no longer refers to the removed
                         ' pedal.
-                        modSettingsData.DataFsw(intFswIndex) = 255
+                        modSettingsData.DataFsw(intFswIndex + 1) = 255
                     End If
                     ' Only the low 7 bits hold the pedal index in this byte. Bit 7 is ignored when
                     ' matching.
-                    If (modSettingsData.DataFsw(intFswIndex + 1) And &H7F) = intIndexOld Then
-                        modSettingsData.DataFsw(intFswIndex + 1) = 255
+                    If (modSettingsData.DataFsw(intFswIndex + 2) And &H7F) = intIndexOld Then
+                        modSettingsData.DataFsw(intFswIndex + 2) = 255
                     End If
                 End If
             Next i

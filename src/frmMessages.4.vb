@@ -328,7 +328,7 @@ Partial Public Class frmMessages
 								frmMessages_MessageEditData(2) += CByte(64 + CByte(IIf(chkMfcStepperSendMsg.Checked, 128, 0)))
 							ElseIf optMfcStepperDown.Checked = True Then
 								frmMessages_MessageEditData(2) += 96
-							ElseIf optMfcStepperDown.Checked = True Then
+							ElseIf optMfcStepperUp.Checked = True Then
 								frmMessages_MessageEditData(2) += 224
 							End If
 						End If

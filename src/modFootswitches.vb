@@ -510,7 +510,7 @@ Module modFootswitches
         Dim OverBase As Integer
         For model As Byte = 0 To TbModel.Max
             For page As Byte = 0 To 7
-                For fsw As Byte = 0 To GetFswCount(CType(model, TbModel)) - 1
+                For fsw As Byte = 1 To GetFswCount(CType(model, TbModel))
                     xFswBase = GetFswBaseAddress(CType(model, TbModel), page, fsw)
                     testActn = CByte(GetFswDefaultAction(CType(model, TbModel), page, fsw, True))
                     If testActn >= CByte(DefActionMin) And testActn <= CByte(DefActionMax) Then

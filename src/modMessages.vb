@@ -683,7 +683,7 @@ Module modMessages
                                             ' values 0 to 24, so 70 falls in the maximum-value
                                             ' block.
                                             Dim bSendMsgs As String = IIf(MsgBytes(t + 2) >= 96, " with messages", "").ToString
-                                            Dim sStepName As String = GetName(SettingsType.Steppers, MsgBytes(t + 2))
+                                            Dim sStepName As String = GetName(SettingsType.Steppers, MsgBytes(t + 2) Mod 32)
                                             Select Case MsgBytes(t + 2) Mod 128
 
                                                 Case 0 To 24
@@ -692,7 +692,7 @@ Module modMessages
                                                     lst.Items.Add("MFC: Set Stepper " & sStepName & " Start Value" & bSendMsgs)
                                                 Case 64 To 88
                                                     lst.Items.Add("MFC: Set Stepper " & sStepName & " Maximum Value" & bSendMsgs)
-                                                Case 96 To 88
+                                                Case 96 To 120
                                                     lst.Items.Add("MFC: Stepper " & sStepName & IIf(MsgBytes(t + 2) < 128, " Down", " Up").ToString & bSendMsgs)
                                                 Case Else
                                                     lst.Items.Add("MFC: Invalid Stepper Request")
