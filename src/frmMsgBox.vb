@@ -284,7 +284,7 @@ Public Class frmMsgBox
             Dim link As HtmlElement = htmMsg.Document.ActiveElement
             Cursor = Cursors.AppStarting
             ' See if we're navigating to a link...
-            Process.Start(link.GetAttribute("href"))
+            StartUrl(link.GetAttribute("href"))
 
         Catch ex As Exception
             MessageBox.Show(CType(Me, IWin32Window), ex.Message, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -148,7 +148,7 @@ Module modUtility
         'Open default email client with the desired address
         Try
             frm.Cursor = Cursors.AppStarting
-            System.Diagnostics.Process.Start( _
+            StartUrl( _
               String.Format("mailto:{0}?subject={1}", _
               Trim(address), _
               Trim(subject)))
@@ -164,11 +164,23 @@ Module modUtility
     Public Sub OpenWebPage(ByVal frm As Form, ByVal sURL As String)
         Try
             frm.Cursor = Cursors.AppStarting
-            System.Diagnostics.Process.Start(sURL)
+            StartUrl(sURL)
         Catch ex As Exception
             MsgBoxWarning(ex.Message, "", Nothing)
         End Try
         frm.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Opens a URL or mailto: address with the desktop's handler. Mono's Process.Start does not
+    ''' start that handler itself, so outside Windows it is called by name.
+    ''' </summary>
+    Public Sub StartUrl(ByVal sURL As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & sURL & """")
+        Else
+            Process.Start(sURL)
+        End If
     End Sub
 
     Public Sub ShowInFileExplorer(ByVal sPathFile As String)
