@@ -6,8 +6,8 @@
  * message a line, to the file named by the environment variable MIDI_OUT_LOG (nothing is
  * written when it is unset).
  *
- * Build: gcc -shared -fPIC -o libwinmm.so stubs/winmm.c  (Mono looks for libwinmm.so next to
- * the program's assembly).
+ * Build it next to the program's assembly, where Mono looks for libwinmm.so, e.g.
+ *   gcc -shared -fPIC -o src/bin/Debug/net48/libwinmm.so stubs/winmm.c
  */
 #include <stdint.h>
 #include <stdio.h>
@@ -15,7 +15,6 @@
 #include <string.h>
 
 #define MMSYSERR_NOERROR     0
-#define MMSYSERR_ERROR       1
 #define MMSYSERR_BADDEVICEID 2
 #define MMSYSERR_INVALHANDLE 5
 #define MMSYSERR_INVALPARAM  11
@@ -117,13 +116,9 @@ uint32_t midiOutOpen(MidiOut **phmo, uint32_t uDeviceID, uintptr_t dwCallback, u
     MidiOut *h;
 
     (void)dwCallback; (void)dwInstance; (void)fdwOpen;
-    if (phmo == NULL)
-        return MMSYSERR_INVALPARAM;
     if (uDeviceID != 0 && uDeviceID != MIDI_MAPPER)
         return MMSYSERR_BADDEVICEID;
     h = malloc(sizeof(MidiOut));
-    if (h == NULL)
-        return MMSYSERR_ERROR;
     h->magic = OPEN_MAGIC;
     h->device = uDeviceID;
     *phmo = h;
@@ -154,10 +149,9 @@ uint32_t midiOutShortMsg(MidiOut *hmo, uint32_t dwMsg)
 
 uint32_t midiOutPrepareHeader(MidiOut *hmo, MIDIHDR *hdr, uint32_t size)
 {
+    (void)size;
     if (!valid(hmo))
         return MMSYSERR_INVALHANDLE;
-    if (hdr == NULL || size < sizeof(MIDIHDR) || hdr->lpData == NULL)
-        return MMSYSERR_INVALPARAM;
     hdr->dwFlags = (hdr->dwFlags & ~MHDR_DONE) | MHDR_PREPARED;
     return MMSYSERR_NOERROR;
 }
@@ -165,10 +159,9 @@ uint32_t midiOutPrepareHeader(MidiOut *hmo, MIDIHDR *hdr, uint32_t size)
 /* The whole buffer goes out before this returns, so the header comes back done at once. */
 uint32_t midiOutLongMsg(MidiOut *hmo, MIDIHDR *hdr, uint32_t size)
 {
+    (void)size;
     if (!valid(hmo))
         return MMSYSERR_INVALHANDLE;
-    if (hdr == NULL || size < sizeof(MIDIHDR))
-        return MMSYSERR_INVALPARAM;
     if (!(hdr->dwFlags & MHDR_PREPARED))
         return MIDIERR_UNPREPARED;
     hdr->dwFlags &= ~MHDR_DONE;
@@ -179,10 +172,9 @@ uint32_t midiOutLongMsg(MidiOut *hmo, MIDIHDR *hdr, uint32_t size)
 
 uint32_t midiOutUnprepareHeader(MidiOut *hmo, MIDIHDR *hdr, uint32_t size)
 {
+    (void)size;
     if (!valid(hmo))
         return MMSYSERR_INVALHANDLE;
-    if (hdr == NULL || size < sizeof(MIDIHDR))
-        return MMSYSERR_INVALPARAM;
     if (hdr->dwFlags & MHDR_INQUEUE)
         return MIDIERR_STILLPLAYING;
     hdr->dwFlags &= ~MHDR_PREPARED;
