@@ -756,7 +756,7 @@ Public Class frmItemOrder
             For j As Integer = 0 To EffectMaxNum - 1
                 ' Effect records are 32 bytes from offset 1.
                 Array.Copy(DataEffectTmp, 1 + j * EffectLen, DataEffect, 1 + Seq(j) * EffectLen, EffectLen)
-                If DataEffect(21 + j * EffectLen) < EffectMaxNum Then DataEffect(21 + j * EffectLen) = Seq(DataEffect(21 + j * EffectLen))
+                If DataEffect(21 + Seq(j) * EffectLen) < EffectMaxNum Then DataEffect(21 + Seq(j) * EffectLen) = Seq(DataEffect(21 + Seq(j) * EffectLen))
             Next
 
             ''copy the msg data
@@ -826,11 +826,11 @@ Public Class frmItemOrder
                         x = GetDefPedalData(CByte(0 + j * 3), CByte(i))
                         If (x And &HF) = 6 Then
                             s = GetDefPedalData(CByte(1 + j * 3), CByte(i))
-                            If s < EffectMaxNum Then SetData(SettingsType.Footswitches, 1 + j * 3, Seq(s))
+                            If s < EffectMaxNum Then SetData(SettingsType.Footswitches, GetPedalBaseAddress(FswModel, j) + 1, Seq(s))
                         End If
                         If (x >> 4) = 6 Then
                             s = GetDefPedalData(CByte(2 + j * 3), CByte(i))
-                            If (s And &H7F) < EffectMaxNum Then SetData(SettingsType.Footswitches, 2 + j * 3, CByte(Seq(s And &H7F) Or (s And &H80)))
+                            If (s And &H7F) < EffectMaxNum Then SetData(SettingsType.Footswitches, GetPedalBaseAddress(FswModel, j) + 2, CByte(Seq(s And &H7F) Or (s And &H80)))
                         End If
                     End If
                 Next
@@ -1128,11 +1128,11 @@ Public Class frmItemOrder
                         x = GetDefPedalData(CByte(0 + j * 3), CByte(i))
                         If (x And &HF) = 7 Or (x And &HF) = 8 Then
                             s = GetDefPedalData(CByte(1 + j * 3), CByte(i))
-                            If s < SteppersNum Then SetData(SettingsType.Footswitches, 1 + j * 3, Seq(s))
+                            If s < SteppersNum Then SetData(SettingsType.Footswitches, GetPedalBaseAddress(FswModel, j) + 1, Seq(s))
                         End If
                         If (x >> 4) = 7 Or (x >> 4) = 8 Then
                             s = GetDefPedalData(CByte(2 + j * 3), CByte(i))
-                            If (s And &H7F) < SteppersNum Then SetData(SettingsType.Footswitches, 2 + j * 3, CByte(Seq(s And &H7F) Or (s And &H80)))
+                            If (s And &H7F) < SteppersNum Then SetData(SettingsType.Footswitches, GetPedalBaseAddress(FswModel, j) + 2, CByte(Seq(s And &H7F) Or (s And &H80)))
                         End If
                     End If
                 Next
