@@ -562,12 +562,12 @@ Public Class frmItemOrder
                     x = GetDefPedalData(CByte(0 + pedal * 3), ModelIndexNow)
                     If (x And &HF) = 9 Then
                         s = GetDefPedalData(CByte(1 + pedal * 3), ModelIndexNow)
-                        If s < 8 Then SetData(SettingsType.Footswitches, 1 + pedal * 3, Seq(s))
+                        If s < 8 Then SetData(SettingsType.Footswitches, GetPedalBaseAddress(CType(ModelIndexNow, TbModel), pedal) + 1, Seq(s))
                     End If
 
                     If (x >> 4) = 9 Then
                         s = GetDefPedalData(CByte(2 + pedal * 3), ModelIndexNow)
-                        If (s And &H7F) < 8 Then SetData(SettingsType.Footswitches, 2 + pedal * 3, CByte(Seq(s And &H7F) Or (s And &H80)))
+                        If (s And &H7F) < 8 Then SetData(SettingsType.Footswitches, GetPedalBaseAddress(CType(ModelIndexNow, TbModel), pedal) + 2, CByte(Seq(s And &H7F) Or (s And &H80)))
                     End If
                 End If
             Next pedal

@@ -64,7 +64,7 @@ Partial Public Class frmMain
 
         If i = -1 Then
             ' Only the data byte of the side being set is passed; the other side's byte is filler.
-            CreateOverride(8, PedIndex, d(0), IIf(bIsPedA, d(1), d(2)), bIsPedA)
+            CreateOverride(8, PedIndex, &HF, IIf(bIsPedA, d(1), d(2)), bIsPedA)
             Exit Sub
         End If
 
@@ -723,8 +723,8 @@ Partial Public Class frmMain
         ' either way.
         If (((ModelIndexNow = TbModel.TB11P) And (DataFsw(a) = &HB)) Or ((ModelIndexNow = TbModel.TB6P) And (DataFsw(a) = &H6))) Then WarnPedalPageLedOff()
 
-        DataFsw(a) = 0
-        DataFsw(a + 1) = 0
+        SetData(SettingsType.Footswitches, a, 0)
+        SetData(SettingsType.Footswitches, a + 1, 0)
 
         ShowLayoutTab()
 

@@ -57,7 +57,7 @@ Partial Public Class frmMain
         End If
         Select Case GetFswLayoutAction(LastClickedFswIndex, False)
             Case FswAction.Effect
-                Picker.SelectedName = GetName(SettingsType.Effects, GetFswLayoutData(LastClickedFswIndex, True))
+                Picker.SelectedName = GetName(SettingsType.Effects, GetFswLayoutData(LastClickedFswIndex, False) And &H7F)
                 Picker.IsNone = False
             Case FswAction.None
                 Picker.SelectedName = ""
@@ -95,7 +95,7 @@ Partial Public Class frmMain
         Picker.ShowNone = False
         Picker.ShowPicklist = frmPicker_PickList.PickSteppersUp
         Select Case GetFswLayoutAction(LastClickedFswIndex, False)
-            Case FswAction.StepperDown
+            Case FswAction.StepperUp
                 ' The stored stepper byte may carry the and-hold flag in bit 7, so it is masked
                 ' off before the name lookup.
                 Picker.SelectedName = GetName(SettingsType.Steppers, GetFswLayoutData(LastClickedFswIndex, False) And &H7F)

@@ -2263,7 +2263,7 @@ Module modSettingsData
         ' SettingCode.None (255).
         SetData(SettingsType.Override, doOvrModelPage + iAddress, (ModelIndexNow << 4) Or PageIndex)
         SetData(SettingsType.Override, doOvrFswIndex + iAddress, FswPedIndex Or CByte(IIf(bIsPedA, doOvrFswA, doOvrFswB)))
-        SetData(SettingsType.Override, doOvrByte0 + iAddress, ActionCode >> CByte(IIf(bIsPedA, 0, 4)))
+        SetData(SettingsType.Override, doOvrByte0 + iAddress, ActionCode << CByte(IIf(bIsPedA, 0, 4)))
         SetData(SettingsType.Override, doOvrByte1 + iAddress, CByte(IIf(bIsPedA, OvrData, SettingCode.None)))
         SetData(SettingsType.Override, doOvrByte2 + iAddress, CByte(IIf(bIsPedA, SettingCode.None, OvrData)))
     End Sub
