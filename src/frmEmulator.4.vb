@@ -41,14 +41,14 @@ Partial Public Class frmEmulator
         ' Pedal 0 is skipped when PEDAL_FIRST is nonzero.
         For bf = PEDAL_FIRST To 2
             'auto effect indices and Up/Down from layout
-            If _PedLayoutNow(bf, 1) < _EffectCount Then
+            If _PedLayoutNow(bf, 1) < _CtrlCount Then
                 _PedalAutoFxIndex(bf, 0) = ReadByteType(SettingsType.Controller, _PedLayoutNow(bf, 1), 23)
                 _PedalAutoToeDown(bf, 0) = ((ReadByteType(SettingsType.Controller, _PedLayoutNow(bf, 1), 22) And &H10) <> 0) 'Auto effect arrow bit
             Else
                 _PedalAutoFxIndex(bf, 0) = &HFF
             End If
             ' Bit 7 of layout byte 2 is a flag (see &H20 below), so the index is masked to 7 bits.
-            If (_PedLayoutNow(bf, 2) And &H7F) < _EffectCount Then
+            If (_PedLayoutNow(bf, 2) And &H7F) < _CtrlCount Then
                 _PedalAutoFxIndex(bf, 1) = ReadByteType(SettingsType.Controller, (_PedLayoutNow(bf, 2) And &H7F), 23)
                 _PedalAutoToeDown(bf, 1) = ((ReadByteType(SettingsType.Controller, (_PedLayoutNow(bf, 2) And &H7F), 22) And &H10) <> 0)
             Else

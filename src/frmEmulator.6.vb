@@ -438,11 +438,11 @@ Partial Public Class frmEmulator
                                     ' byte, and setting 18 is the controller number.
                                     SendMidi3(CByte(&HB0 Or ReadByteType(SettingsType.Controller, CtrlNum, 17)), ReadByteType(SettingsType.Controller, CtrlNum, 18), ReadByteType(SettingsType.Controller, CtrlNum, 21), "")   ' get midi status byte
                                 Case 1                                                  ' heel down (A)
-                                    TextAppend("Send " & GetName(SettingsType.Controller, byte2) & " heel-down value")
+                                    TextAppend("Send " & GetName(SettingsType.Controller, CtrlNum) & " heel-down value")
                                     ' get midi status byte
                                     SendMidi3(CByte(&HB0 Or ReadByteType(SettingsType.Controller, CtrlNum, 17)), ReadByteType(SettingsType.Controller, CtrlNum, 18), ReadByteType(SettingsType.Controller, CtrlNum, 20), "")
                                 Case 2                                                  ' toe down (B)
-                                    TextAppend("Send " & GetName(SettingsType.Controller, byte2) & " toe-down value")
+                                    TextAppend("Send " & GetName(SettingsType.Controller, CtrlNum) & " toe-down value")
                                     ' get midi status byte
                                     SendMidi3(CByte(&HB0 Or ReadByteType(SettingsType.Controller, CtrlNum, 17)), ReadByteType(SettingsType.Controller, CtrlNum, 18), ReadByteType(SettingsType.Controller, CtrlNum, 19), "")
                             End Select

@@ -483,10 +483,10 @@ Partial Public Class frmEmulator
     Private Sub DisablePedal(ind As Byte)
 
         'Send "all off"
-        If (PedalFlags(ind) And PedalFlag.AssignedB) = 0 Then Exit Sub
+        If (PedalFlags(ind) And (PedalFlag.AssignedA Or PedalFlag.AssignedB)) = 0 Then Exit Sub
 
         Dim ctrlind As Byte
-        ctrlind = _PedLayoutNow(0, 1)
+        ctrlind = _PedLayoutNow(ind, 1)
         ' &HFF marks an empty layout slot.
         If ctrlind <> &HFF Then
             If ReadByteType(SettingsType.Controller, ctrlind, 22) And &H4 Then
@@ -494,7 +494,7 @@ Partial Public Class frmEmulator
                 SendMidi3(CByte(&HB0 Or ReadByteType(SettingsType.Controller, ctrlind, 17)), ReadByteType(SettingsType.Controller, ctrlind, 18), ReadByteType(SettingsType.Controller, ctrlind, 21), "")
             End If
         End If
-        ctrlind = _PedLayoutNow(0, 2)
+        ctrlind = _PedLayoutNow(ind, 2)
         If ctrlind <> &HFF Then
             ' The B slot may carry the high bit, which is masked off before it is used as a
             ' controller index.
