@@ -193,6 +193,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SelectUpDownPatches()
+        InitBankPatch()
         frmBankPatch_BankPatch.Title = "Patch Up/Down Selections"
         frmBankPatch_BankPatch.MultiSelect = True
         frmBankPatch_BankPatch.ShowSetBank = False

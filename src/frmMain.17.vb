@@ -222,7 +222,7 @@ Partial Public Class frmMain
             i = 1 + DataStepper(0) * 70
             sMsg &= "Steppers: " & i.ToString & " bytes" & vbLf
             iTotal += i
-            i = 1 + DataStepper(0) * 24
+            i = 1 + DataCtrl(0) * 24
             sMsg &= "Controllers: " & i.ToString & " bytes" & vbLf
             iTotal += i
             ' Overrides use one byte per entry for the count held at that index, plus 5 bytes for

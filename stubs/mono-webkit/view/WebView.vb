@@ -94,7 +94,7 @@ Public Class WebView
     End Sub
 
     Public ReadOnly Property Window As IWindow
-    Public ReadOnly Property Navigation As INavigation
+    Public ReadOnly Property Navigation As INavigation = New NoNavigation()
     Public Property Offline As Boolean
 
     Public Sub FocusIn(focus As FocusOption)
@@ -120,4 +120,48 @@ Public Class WebView
 
     Public Sub ExecuteScript(script As String)
     End Sub
+
+    ''' <summary>
+    ''' There is no page history. Mono's WebBrowser calls Reload when a modal dialog disables its
+    ''' window, so every member is there and does nothing.
+    ''' </summary>
+    Private Class NoNavigation
+        Implements INavigation
+
+        Public ReadOnly Property CanGoBack As Boolean Implements INavigation.CanGoBack
+        Public ReadOnly Property CanGoForward As Boolean Implements INavigation.CanGoForward
+        Public ReadOnly Property HistoryCount As Integer Implements INavigation.HistoryCount
+
+        Public Function Back() As Boolean Implements INavigation.Back
+            Return False
+        End Function
+
+        Public Function Forward() As Boolean Implements INavigation.Forward
+            Return False
+        End Function
+
+        Public Sub Home() Implements INavigation.Home
+        End Sub
+
+        Public Sub Reload() Implements INavigation.Reload
+        End Sub
+
+        Public Sub Reload(option1 As ReloadOption) Implements INavigation.Reload
+        End Sub
+
+        Public Sub [Stop]() Implements INavigation.Stop
+        End Sub
+
+        Public Sub Go(index As Integer) Implements INavigation.Go
+        End Sub
+
+        Public Sub Go(index As Integer, relative As Boolean) Implements INavigation.Go
+        End Sub
+
+        Public Sub Go(url As String) Implements INavigation.Go
+        End Sub
+
+        Public Sub Go(url As String, flags As LoadFlags) Implements INavigation.Go
+        End Sub
+    End Class
 End Class
