@@ -3,9 +3,11 @@ Imports System.Drawing.Drawing2D
 Partial Public Class frmMessages
     Inherits Form
 
-    Private Sub frmMessages_Load(sender As Object, e As EventArgs)
+    Private Sub frmMessages_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         SetChildForm(Me)
+        ReDim SysExMsgData(255)
+        sKeyNames = New String() {"C", "C#", "D", "D#", "E", "F", "F#", "G", "G#", "A", "A#", "B"}
 
         ' set the aesthetic colours
         tabMIDI.BackColor = BackColorSkin
@@ -256,6 +258,7 @@ Partial Public Class frmMessages
                                     optAdjustment.Checked = True
                                     SetValidSpinValue(spnRpnChannel, (frmMessages_MessageEditData(0) And &HF) + 1) ' Midi Channel
                                     SetValidSpinValue(spnRpnMsbData, frmMessages_MessageEditData(2)) ' first byte or increment/decrement
+                                    chkRpnLsbData.Checked = False
                                     If frmMessages_MessageEditSize >= 6 Then
                                         If frmMessages_MessageEditData(4) = 38 Then
                                             ' RPN NATIVE data with an LSB
@@ -394,9 +397,9 @@ Partial Public Class frmMessages
                     optMidiOtherPitchBend.Checked = True
                     If frmMessages_MessageEditSize >= 3 Then
                         SetValidSpinValue(spnOther1, (frmMessages_MessageEditData(0) And &HF) + 1) ' Midi Channel
-                        ' The first data byte is taken as the high seven bits and the second as
-                        ' the low seven: 0x40 0x00 gives 64 * 128 + 0 = 8192.
-                        SetValidSpinValue(spnOther2, frmMessages_MessageEditData(1) * 128 + frmMessages_MessageEditData(2)) ' Bend
+                        ' The first data byte is the low seven bits and the second the high
+                        ' seven: 0x00 0x40 gives 0 + 64 * 128 = 8192.
+                        SetValidSpinValue(spnOther2, frmMessages_MessageEditData(1) + frmMessages_MessageEditData(2) * 128) ' Bend
                     Else
                         MsgBoxError("Invalid MIDI Pitch Bend length: " & frmMessages_MessageEditSize.ToString, "", Nothing)
                     End If
@@ -421,9 +424,9 @@ Partial Public Class frmMessages
                             tabMsgMIDI.SelectedIndex = 4
                             optMidiOtherSongPosition.Checked = True
                             If frmMessages_MessageEditSize >= 3 Then
-                                ' Same seven-bit packing as pitch bend: 0x01 0x10 gives 128 + 16 =
+                                ' Same seven-bit packing as pitch bend: 0x10 0x01 gives 16 + 128 =
                                 ' 144.
-                                SetValidSpinValue(spnOther2, frmMessages_MessageEditData(1) * 128 + frmMessages_MessageEditData(2)) ' Position
+                                SetValidSpinValue(spnOther2, frmMessages_MessageEditData(1) + frmMessages_MessageEditData(2) * 128) ' Position
                             End If
 
                         Case 3
@@ -449,7 +452,7 @@ Partial Public Class frmMessages
                                         ' Command 0 with data 0 is startup; any other data value
                                         ' is a relay setting handed whole to ShowRelaySettings.
                                         If frmMessages_MessageEditData(2) = 0 Then
-                                            tabMsgMFC.SelectedIndex = 0
+                                            tabMsgMFC.SelectedIndex = 3
                                             optMfcStartup.Checked = True
                                         Else ' relays
                                             tabMsgMFC.SelectedIndex = 3
@@ -462,10 +465,8 @@ Partial Public Class frmMessages
                                         tabMsgMFC.SelectedIndex = 3
                                         optPause.Checked = True
                                         ' The spin value is the product of the command byte (1-8)
-                                        ' and the data byte, e.g. 4 and 10 give 40. A product
-                                        ' above 255 does not fit a Byte and raises an
-                                        ' OverflowException.
-                                        SetValidSpinValue(spnPause, CByte(frmMessages_MessageEditData(1) * frmMessages_MessageEditData(2)))
+                                        ' and the data byte, e.g. 4 and 250 give 1000.
+                                        SetValidSpinValue(spnPause, CInt(frmMessages_MessageEditData(1)) * frmMessages_MessageEditData(2))
 
                                     Case 9
                                         ' pages
@@ -500,6 +501,8 @@ Partial Public Class frmMessages
                                                 optMfcBankUp.Checked = True
                                             Case 34
                                                 optMfcBankNow.Checked = True
+                                            Case 35
+                                                optMfcBankPrev.Checked = True
                                         End Select
 
                                     Case 11

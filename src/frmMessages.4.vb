@@ -175,6 +175,7 @@ Partial Public Class frmMessages
 
 					frmMessages_MessageLastUsedTab = frmMessages_MsgLastTabEnum.MsgMidiOther
 					'Set message array size and upload data
+					frmMessages_MessageEditSize = 0
 
 					If optMidiOtherNoteOff.Checked = True Then
 						frmMessages_MessageEditData(frmMessages_MessageEditSize) = 128 Or CByte(spnOther1.Value - 1)

@@ -535,7 +535,7 @@ Module modMessages
                                 End If
                             Case &HF2   'Song Position Pointer
                                 If t <= MsgLen - 3 Then
-                                    lst.Items.Add("SONG POSITION POINTER  Value:" & (MsgBytes(t + 1) + MsgBytes(t + 2) * 128 - 8192).ToString)
+                                    lst.Items.Add("SONG POSITION POINTER  Value:" & (MsgBytes(t + 1) + MsgBytes(t + 2) * 128).ToString)
                                     MsgShowing(mlt, MsgNum, 1) = 3
                                     t += 2
                                 Else
@@ -654,6 +654,8 @@ Module modMessages
                                                     lst.Items.Add("MFC: Bank Up")
                                                 Case 34
                                                     lst.Items.Add("MFC: Bank Now")
+                                                Case 35
+                                                    lst.Items.Add("MFC: Previous Bank")
                                                 Case Else
                                                     lst.Items.Add("MFC: Invalid Bank Request")
                                             End Select
