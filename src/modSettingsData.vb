@@ -2222,12 +2222,13 @@ Module modSettingsData
                 If bytGroup > OvrGroupIndex Then SetData(SettingsType.Patches, iAddress, CByte(bytGroup - 1))
             End If
         Next
+        ' The group's first block is found while the count bytes still stand where it counts them.
+        Dim iBlockStart As Integer = modFootswitches.GetOvrBlockStartAddress(OvrGroupIndex)
         If DataOverride(doOvrGroupCount) > 0 Then SetData(SettingsType.Override, doOvrGroupCount, CByte(DataOverride(doOvrGroupCount) - 1))
         ' With no groups left, the buffer is reset to the single count byte.
         If DataOverride(doOvrGroupCount) = 0 Then
             ReDim Preserve DataOverride(0)
         Else
-            Dim iBlockStart As Integer = modFootswitches.GetOvrBlockStartAddress(OvrGroupIndex)
             ' Each removal at the group start pulls the next block into that spot, so the same
             ' address is removed iBlockCount times.
             For i As Integer = 0 To iBlockCount - 1

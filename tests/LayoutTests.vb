@@ -403,7 +403,10 @@ Public Class LayoutTests
              End Sub)
     End Sub
 
-    ''' <summary>Override sets: new for patches, a switch override, prev/next, find, change patches, remove.</summary>
+    ''' <summary>
+    ''' Override sets: new for patches, a switch override, prev/next, find, change patches, remove;
+    ''' the next set keeps its override.
+    ''' </summary>
     <Fact>
     Public Sub Overrides_NewAssignPrevNextFindChangeRemove()
         OnUi(Sub()
@@ -430,6 +433,7 @@ Public Class LayoutTests
                  Assert.Equal(1, OvrIndexNow)
                  Assert.Equal(CByte(1), DataPatch(30 + 17 * 28))
                  Assert.Equal(UnassignName, f.labFsw03a.Text)
+                 MenuA(f, f.labFsw04a, f.mnuFswBankA)
                  f.butOverridePrev.PerformClick()
                  Assert.Equal(0, OvrIndexNow)
                  Assert.Equal("Bank B", f.labFsw03a.Text)
@@ -451,7 +455,8 @@ Public Class LayoutTests
 
                  WhenShown(Of frmMsgBox)(Sub(m) ClickButton(m, "OK"))
                  f.butOverrideRemove.PerformClick()
-                 Assert.Equal(New Byte() {1, 0}, Ovr())
+                 Assert.Equal(New Byte() {1, 1, &H40, 4 Or &H40, 5, 0, 0}, Ovr())
+                 Assert.Equal("Bank A", f.labFsw04a.Text)
                  Assert.Equal(CByte(255), DataPatch(30 + 6 * 28))
                  Assert.Equal(CByte(0), DataPatch(30 + 17 * 28))
                  Assert.Equal(0, OvrIndexNow)
