@@ -52,12 +52,14 @@ Partial Public Class frmMain
                         sMsg &= vbLf & "Please install the latest version of MFC Edit," & vbLf & "then you can open this settings file."
                         sMsg &= vbLf & vbLf & NameAndVersion(SaveV)
                         MsgBoxError(sMsg, "", Nothing)
+                        bOpeningFile = False
                         Exit Sub
                     End If
                     'Store the data in program arrays
                     ParseRawData()
                 Catch ex As Exception
                     MsgBoxError("Cannot read file:" & vbLf & sFileName & vbLf & vbLf & ex.Message, "", Nothing)
+                    bOpeningFile = False
                     Exit Sub
                 End Try
                 'Success! Assume that any correctable errors have been corrected.

@@ -43,4 +43,25 @@ Public Class FileTests
                  Assert.NotEqual(sBig, strFileNameNow)
              End Sub)
     End Sub
+
+    ''' <summary>A file from a newer version is refused, and the warnings still speak afterwards.</summary>
+    <Fact>
+    Public Sub FileRead_RefusedNewerFileLeavesTheWarningsOn()
+        OnUi(Sub()
+                 Dim f = MainForm()
+                 CallPrivate(f, "NewFile")
+                 Dim sNewer = Path.Combine(TempDir(), "newer.tb2")
+                 Dim b(299) As Byte
+                 b(264) = 9
+                 File.WriteAllBytes(sNewer, b)
+                 WhenShown(Of frmMsgBox)(Sub(m) ClickButton(m, "OK"))
+                 CallPrivate(f, "FileRead", sNewer)
+                 Assert.StartsWith("This file was saved in a newer version", modMsgBox.CustomMsgBox.Message)
+
+                 OnceWarning.bInconsistentChar = False
+                 WhenShown(Of frmMsgBox)(Sub(m) ClickButton(m, "OK"))
+                 f.txtPageName.Text = "Page 1~"
+                 Assert.StartsWith("Some special characters", modMsgBox.CustomMsgBox.Message)
+             End Sub)
+    End Sub
 End Class
