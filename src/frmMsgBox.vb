@@ -610,12 +610,21 @@ Public Class frmMsgBox
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono does not implement ExecCommand, so outside Windows the message's text is put on the
+    ''' clipboard, and Select All leaves the text as it is.
+    ''' </summary>
     Private Sub CopyHtml()
-        If HtmlTextIsSelected() Then htmMsg.Document.ExecCommand("Copy", False, Nothing)
+        If Not HtmlTextIsSelected() Then Exit Sub
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Clipboard.SetText(htmMsg.Document.Body.InnerText)
+        Else
+            htmMsg.Document.ExecCommand("Copy", False, Nothing)
+        End If
     End Sub
 
     Private Sub SelectAllHtml()
-        htmMsg.Document.ExecCommand("SelectAll", False, Nothing)
+        If Environment.OSVersion.Platform <> PlatformID.Unix Then htmMsg.Document.ExecCommand("SelectAll", False, Nothing)
     End Sub
 
 

@@ -491,4 +491,25 @@ Public Class GlobalTests
         Assert.StartsWith("Editor version ", lines(2))
         Assert.Equal(lines(2).Replace("Editor version ", "Settings file version "), lines(4))
     End Sub
+
+    ''' <summary>The message box's Select All and Copy leave its text on the clipboard.</summary>
+    <Fact>
+    Public Sub MessageBox_CopyPutsTheMessageOnTheClipboard()
+        Dim sCopied As String = ""
+        OnUi(Sub()
+                 Clipboard.Clear()
+                 WhenShown(Of frmMsgBox)(Sub(b)
+                                             Try
+                                                 CallPrivate(b, "mnuHtmlSelectAll_Click", Nothing, EventArgs.Empty)
+                                                 CallPrivate(b, "mnuCopy_Click", Nothing, EventArgs.Empty)
+                                                 sCopied = Clipboard.GetText()
+                                             Catch ex As Exception
+                                                 sCopied = ex.Message
+                                             End Try
+                                             ClickButton(b, "OK")
+                                         End Sub)
+                 MainForm().mnuMainHelpAbout.PerformClick()
+             End Sub)
+        Assert.Contains("Editor version ", sCopied)
+    End Sub
 End Class
