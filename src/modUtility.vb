@@ -11,6 +11,11 @@ Module modUtility
     Public Sub SpinFix_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         'This avoids an error message when entering a value manually on an NumericUpDown control.
         If e.KeyCode = Keys.Enter Then e.SuppressKeyPress = True
+        'Mono takes the first typed change of a box whose text it never changed as its own and does
+        'not read it back, so outside Windows the key marks the box's text as the user's edit.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            GetType(UpDownBase).GetProperty("UserEdit", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(sender, True, Nothing)
+        End If
     End Sub
     Public Sub SpinFix_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs)
         'This fixes a bug with the arrow-type NumericUpDown controls - when using the manual entry and then

@@ -198,6 +198,23 @@ Public Class GlobalTests
              End Sub)
     End Sub
 
+    ''' <summary>A digit typed into a box that still shows its first 0 is stored when the box is left.</summary>
+    <Fact>
+    Public Sub GlobalDefaults_DigitTypedIntoANewBoxIsStoredOnLeaving()
+        OnUi(Sub()
+                 Dim f = MainForm()
+                 CallPrivate(f, "NewFile")
+                 ShowGlobalPage(f, 0)
+                 f.chkDefaultLSB.Checked = True
+                 f.spnDefaultLSB.EndInit() ' as the form's designer code leaves a new box
+                 f.spnDefaultLSB.Focus()
+                 CallPrivate(f, "spn_KeyDown", f.spnDefaultLSB, New KeyEventArgs(Keys.D7))
+                 f.spnDefaultLSB.Controls.OfType(Of TextBox)().First().Text = "7"
+                 f.chkDefaultLSB.Focus()
+                 Assert.Equal(CByte(7), DataGlobal(18))
+             End Sub)
+    End Sub
+
     ''' <summary>Custom backtracking opens frmBacktrack: OK writes its checks, Cancel keeps them.</summary>
     <Fact>
     Public Sub Backtracking_CustomOpensTheDialogAndOkWritesItsChecks()
