@@ -507,7 +507,8 @@ Partial Public Class frmMain
         Dim rectSize As New Rectangle(0, 0, grp.Width, grp.Height)
         ' This gradient spans the group box's own bounds, starting at its left edge rather than
         ' the form's.
-        Dim brushInside As Brush = New LinearGradientBrush(rectSize, BackColorSkin, BackColorGradient, LinearGradientMode.Horizontal)
-        e.Graphics.FillRectangle(brushInside, rectSize)
+        Using brushInside As Brush = New LinearGradientBrush(rectSize, BackColorSkin, BackColorGradient, LinearGradientMode.Horizontal)
+            e.Graphics.FillRectangle(brushInside, rectSize)
+        End Using
     End Sub
 End Class
