@@ -129,7 +129,7 @@ Public Class clsMRU
 
     Public Property ItemNow() As String
         Get
-            If _MruLimit > 0 Then ItemNow = Me(0) Else ItemNow = ""
+            If _MruLimit >= 0 Then ItemNow = Me(0) Else ItemNow = ""
         End Get
         Set(ByVal Value As String)
             Dim i As Integer
