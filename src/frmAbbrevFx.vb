@@ -44,9 +44,9 @@ Public Class frmAbbrevFx
 
         ' shift up past blank column
         For i = 0 To 14
-            ' Columns 5 to 9 stay empty, so this run starts at column 10 and takes the 15
-            ' consecutive codes from '!' on. Column 25 of this row takes the backslash below.
-            AddLabel((i + 10) * AvailFxLblSpacingHoriz + AvailFxLblSpacingHoriz, AvailFxLblTop + AvailFxLblSpacingVert * 2, Asc("!") + i)
+            ' Columns 5 to 9 stay empty, so this run starts at column 10 and covers the 15
+            ' consecutive codes from '!' on, leaving the columns of " and , empty. Column 25 of this row takes the backslash below.
+            If Asc("!") + i <> Asc("""") And Asc("!") + i <> Asc(",") Then AddLabel((i + 10) * AvailFxLblSpacingHoriz + AvailFxLblSpacingHoriz, AvailFxLblTop + AvailFxLblSpacingVert * 2, Asc("!") + i)
         Next i
 
         ' fill in backslash at the end of the row
@@ -183,9 +183,9 @@ Public Class frmAbbrevFx
     Private Sub frmAbbrevFx_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
 
         Dim ChVal As Integer = Asc(e.KeyChar)
-        ' Codes 33 to 126 are the printable ASCII range without space. Any other key leaves the
+        ' Codes 33 to 126 are the printable ASCII range without space; " and , are excluded. Any other key leaves the
         ' choice unchanged and the dialog open.
-        If ChVal >= 33 And ChVal <= 126 Then
+        If ChVal >= 33 And ChVal <= 126 And ChVal <> Asc("""") And ChVal <> Asc(",") Then
             ' within char range
             If frmAbbrevFx_SelectedAbbrevFx = ChVal Then
                 ' de-select
