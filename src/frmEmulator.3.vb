@@ -174,7 +174,7 @@ Partial Public Class frmEmulator
     End Sub
 
     Private Sub CopyNowToPrev(bInit As Boolean)
-        For iByte As Integer = 0 To 11
+        For iByte As Integer = 0 To 12
             _EffectStatePrev(iByte) = _EffectStateNow(iByte)
         Next
         For iStep As Integer = 0 To _StepperCount - 1
