@@ -538,8 +538,9 @@ Partial Public Class frmEmulator
                 ' When bit &H1 of &H29 is set, a bank change selects the same slot in the new
                 ' bank, or slot 0 when no patch was selected.
                 If ReadByte(_StartGlobal + &H29) And &H1 Then
-                    If _PatchIndexNow = 255 Then _PatchIndexNow = 0
-                    SendPatch(_BankIndexNow * 10 + _PatchIndexNow Mod 10, SendAction.PatchKeepsBank, True, True)
+                    Dim slot As Byte = _PatchIndexNow Mod 10
+                    If _PatchIndexNow = 255 Then slot = 0
+                    SendPatch(_BankIndexNow * 10 + slot, SendAction.PatchKeepsBank, True, True)
                 End If
             End If
         End If
