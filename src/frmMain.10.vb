@@ -415,6 +415,9 @@ Partial Public Class frmMain
         ' Item order must match the stored mode codes, because the selected index is written
         ' directly as the code.
         Dim CurIndexTop As Integer = cmbDisplayTop.SelectedIndex
+        ' Read before the top line is refilled: its new selection reloads the bottom line from
+        ' the stored mode, which drops an item the new model lacks.
+        Dim CurIndexBot As Integer = cmbDisplayBottom.SelectedIndex
         cmbDisplayTop.Items.Clear()
         cmbDisplayTop.Items.Add("Bank Name")
         cmbDisplayTop.Items.Add("Page Name")
@@ -431,10 +434,9 @@ Partial Public Class frmMain
         If bSetIndex Then
             ' Keep the previous selection when it still exists; otherwise fall back to the first
             ' item.
-            If CurIndexTop < 0 Or CurIndexTop >= cmbDisplayTop.Items.Count Then cmbDisplayTop.SelectedIndex = 0 Else If DataGlobal(107) < 4 And CurIndexTop = 5 Then cmbDisplayTop.SelectedIndex = 4 Else cmbDisplayTop.SelectedIndex = CurIndexTop
+            If DataGlobal(107) <> 0 And DataGlobal(107) < 4 And CurIndexTop = 5 Then cmbDisplayTop.SelectedIndex = 4 Else If CurIndexTop < 0 Or CurIndexTop >= cmbDisplayTop.Items.Count Then cmbDisplayTop.SelectedIndex = 0 Else cmbDisplayTop.SelectedIndex = CurIndexTop
         End If
 
-        Dim CurIndexBot As Integer = cmbDisplayBottom.SelectedIndex
         cmbDisplayBottom.Items.Clear()
         cmbDisplayBottom.Items.Add("MFC Patch Name")
         cmbDisplayBottom.Items.Add("MIDI Program Number")
@@ -450,7 +452,7 @@ Partial Public Class frmMain
             cmbDisplayBottom.Items.Add("Axe-FX II Scene Number")
         End If
         If bSetIndex Then
-            If CurIndexBot < 0 Or CurIndexBot >= cmbDisplayBottom.Items.Count Then cmbDisplayBottom.SelectedIndex = 0 Else If DataGlobal(107) < 4 And CurIndexBot = 6 Then cmbDisplayTop.SelectedIndex = 5 Else cmbDisplayBottom.SelectedIndex = CurIndexBot
+            If DataGlobal(107) <> 0 And DataGlobal(107) < 4 And CurIndexBot = 6 Then cmbDisplayBottom.SelectedIndex = 5 Else If CurIndexBot < 0 Or CurIndexBot >= cmbDisplayBottom.Items.Count Then cmbDisplayBottom.SelectedIndex = 0 Else cmbDisplayBottom.SelectedIndex = CurIndexBot
         End If
     End Sub
 
