@@ -359,6 +359,8 @@ Partial Public Class frmMain
                 If DataPatch(32 + j * 28) = ind Then
                     SetData(SettingsType.Patches, 31 + j * 28, 255)
                     SetData(SettingsType.Patches, 32 + j * 28, 255)
+                ElseIf DataPatch(32 + j * 28) > ind Then
+                    SetData(SettingsType.Patches, 32 + j * 28, CByte(DataPatch(32 + j * 28) - 1))
                 End If
             End If
         Next
