@@ -576,7 +576,7 @@ Partial Public Class frmMain
         MsgStepDefaultData(1, 1) = &H10
         MsgStepDefaultData(1, 2) = 3
 
-        SetWord(SettingsType.Steppers, 95, 0, True)
+        SetWord(SettingsType.Steppers, 97, 0, True)
         DataStepper(99) = 0
 
         DataStepper(101) = 8
