@@ -20,14 +20,16 @@ Partial Public Class frmMain
 				' Vertical midline less one pixel, using integer division. For a height of 7 this
 				' gives 7 - 3 - 1 = 3.
 				Dim y As System.Int32 = r.Bottom - (r.Height \ 2) - 1
+				Using bBright As New SolidBrush(modColours.BackColorBright), bSkin As New SolidBrush(modColours.BackColorSkin), pDark As New Pen(modColours.BackColorDarker)
 				' Drawing the background
-				e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorBright), r)
+				e.Graphics.FillRectangle(bBright, r)
 				' Paints the left strip in the skin colour so the check and image column stays
 				' unbroken across separators.
-				e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorSkin), 0, 0, MenuCheckMargin, r.Height)
+				e.Graphics.FillRectangle(bSkin, 0, 0, MenuCheckMargin, r.Height)
 				' Starts at 32, past the 26-pixel strip, and stops 4 pixels short of the right
 				' edge.
-				e.Graphics.DrawLine(New Pen(modColours.BackColorDarker), MenuItemMargin, y, r.Right - 4, y)
+				e.Graphics.DrawLine(pDark, MenuItemMargin, y, r.Right - 4, y)
+				End Using
 			Else
 				' Vertical separators fall back to the default drawing.
 				MyBase.OnRenderSeparator(e)
@@ -47,28 +49,38 @@ Partial Public Class frmMain
 			' Title items keep the same look whether selected or disabled.
 			If isTitle Then
 				' A title
-				e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorDarker), r)
+				Using bDark As New SolidBrush(modColours.BackColorDarker), pBlack As New Pen(System.Drawing.Color.Black, 1.0F)
+				e.Graphics.FillRectangle(bDark, r)
 				' Add a border at the bottom
-                e.Graphics.DrawLine(New Pen(System.Drawing.Color.Black, 1.0F), 0, r.Height - 1, r.Width, r.Height - 1)
+                e.Graphics.DrawLine(pBlack, 0, r.Height - 1, r.Width, r.Height - 1)
+				End Using
 			Else
 				If e.Item.Selected Then
 					If e.Item.Enabled Then
 						Dim r0 As Integer = 0
+						Using bSkin As New SolidBrush(modColours.BackColorSkin), pBright As New Pen(modColours.BackColorBright, 1.0F)
 						' Drawing the background
-						e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorSkin), r)
-                        e.Graphics.DrawRectangle(New Pen(modColours.BackColorBright, 1.0F), 1, r0, r.Width - 2, r.Height - 1)
+						e.Graphics.FillRectangle(bSkin, r)
+                        e.Graphics.DrawRectangle(pBright, 1, r0, r.Width - 2, r.Height - 1)
+						End Using
 					Else
+						Using bBright As New SolidBrush(modColours.BackColorBright), bSkin As New SolidBrush(modColours.BackColorSkin)
 						' Drawing the background
-						e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorBright), r)
-						e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorSkin), 0, 0, MenuCheckMargin, r.Height)
+						e.Graphics.FillRectangle(bBright, r)
+						e.Graphics.FillRectangle(bSkin, 0, 0, MenuCheckMargin, r.Height)
+						End Using
 					End If
 
                     ' Drawn for every selected item, enabled or not.
-                    e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.Black, 1.0F), 2, 1, r.Width - 4, r.Height - 3)
+                    Using pBlack As New Pen(System.Drawing.Color.Black, 1.0F)
+                    e.Graphics.DrawRectangle(pBlack, 2, 1, r.Width - 4, r.Height - 3)
+                    End Using
 				Else
+					Using bBright As New SolidBrush(modColours.BackColorBright), bSkin As New SolidBrush(modColours.BackColorSkin)
 					' Drawing the background
-					e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorBright), r)
-					e.Graphics.FillRectangle(New SolidBrush(modColours.BackColorSkin), 0, 0, MenuCheckMargin, r.Height)
+					e.Graphics.FillRectangle(bBright, r)
+					e.Graphics.FillRectangle(bSkin, 0, 0, MenuCheckMargin, r.Height)
+					End Using
 				End If
 			End If
 		End Sub
