@@ -63,6 +63,7 @@ Partial Public Class frmMain
 
         'Draw focus box around item
         e.DrawFocusRectangle()
+        sngBrush.Dispose()
 
     End Sub
 
