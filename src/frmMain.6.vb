@@ -195,7 +195,7 @@ Partial Public Class frmMain
 
             Next FswIndex
             ' delete override blocks
-            For fswNumber As Integer = 0 To GetFswCount(CType(ModelIndexNow, TbModel)) - 1
+            For fswNumber As Integer = 1 To GetFswCount(CType(ModelIndexNow, TbModel))
                 ' Sets are visited last to first, and each address is fetched again after any
                 ' deletion.
                 For index As Integer = DataOverride(0) - 1 To 0 Step -1
@@ -305,16 +305,17 @@ Partial Public Class frmMain
                 ' get base address for the footswitch data
                 baseAddress = GetFswBaseAddress(CType(ModelIndexNow, TbModel), PageIndexNow, ctlIndex)
 
-                ' read current default data
-                ovrFsw(0) = DataFsw(0 + baseAddress)
-                ovrFsw(1) = DataFsw(1 + baseAddress)
-                ovrFsw(2) = DataFsw(2 + baseAddress)
                 ' loop through all override for the footswitch
                 For index = DataOverride(0) - 1 To 0 Step -1
 
                     ' die Anfangsadresse des Override, sofern existent
                     ovrAddress = GetOvrBlockAddress(CType(ModelIndexNow, TbModel), PageIndexNow, ctlIndex, index)
                     If ovrAddress = -1 Then Continue For
+
+                    ' read current default data
+                    ovrFsw(0) = DataFsw(0 + baseAddress)
+                    ovrFsw(1) = DataFsw(1 + baseAddress)
+                    ovrFsw(2) = DataFsw(2 + baseAddress)
 
                     ' An A override replaces the low nibble and data A. A B override replaces the
                     ' high nibble and data B.
