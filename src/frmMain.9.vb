@@ -609,6 +609,7 @@ Partial Public Class frmMain
             End If
             ' The selection follows the moved message to its new position.
             ShowMsgList(lstPatchMessages, SettingsType.Patches, CByte(IIf(optPatchMsgDefault.Checked, SettingCode.UseDefault, 0)), CByte(PatchIndexNow), nMsgIndexNow - 1)
+            If bSetData Then SetDirtyState(True)
         End If
 
     End Sub
