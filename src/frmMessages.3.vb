@@ -244,7 +244,7 @@ Partial Public Class frmMessages
                                     SetValidSpinValue(spnPcChannel, (frmMessages_MessageEditData(0) And &HF) + 1) ' Midi Channel
                                     SetValidSpinValue(spnPcLSB, frmMessages_MessageEditData(2)) ' Bank number
                                 End If
-                                If (frmMessages_MessageEditData(3) And &HF0) = &HC0 Then
+                                If frmMessages_MessageEditSize >= 5 AndAlso (frmMessages_MessageEditData(3) And &HF0) = &HC0 Then
                                     SetValidSpinValue(spnPcNumber, frmMessages_MessageEditData(4)) ' Program Change 
                                 End If
                             Case 6 ' data entry, we have a different messaging system for this as an increment/decrement function is also available
