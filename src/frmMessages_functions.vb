@@ -262,6 +262,7 @@ Partial Public Class frmMessages
                 ' Scanning backwards, an F7 found before any F0 means the caret sits after a
                 ' closed message.
                 If SysExMsgData(nByte) = &HF7 Then
+                    DecodeHex(False)
                     MsgBoxError("The checksum is calculated from the previous F0 value (start of system exclusive) to the current text position.  However, found F7 (end of system exclusive) before current text position.", "", Nothing)
                     Exit For
                 ElseIf SysExMsgData(nByte) = &HF0 Then
