@@ -52,6 +52,11 @@ Public Class frmMidiDump
   End Sub
 
   Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    ' Close stays disabled while a transfer is running, so the form stays open until it ends.
+    If Not butClose.Enabled Then
+      e.Cancel = True
+      Exit Sub
+    End If
     My.Settings.LastMidiUpload = cmbMidiOut.Text
     MidiClose()
 
@@ -202,8 +207,8 @@ Public Class frmMidiDump
     ' type. For 147 bytes the fields are 0x13 and 0x01.
     MidiSysEx(SD_TYPE_BYTES_MSB) = CByte(TYPE_IS_PAGE Or ((LastByte >> 7) And TYPE_MASK))
     ' Whole percent plus one decimal digit. With 36 of 360 bytes sent, this gives 10 and 0.
-    MidiSysEx(SD_PCT_COMPLETE) = CByte(BytesSent * 100 / MapBytes)
-    MidiSysEx(HEADER_BYTES) = CByte(BytesSent * 1000 / MapBytes Mod 10)     ' send the 1-decimal place of complete percentage
+    MidiSysEx(SD_PCT_COMPLETE) = CByte(BytesSent * 100 \ MapBytes)
+    MidiSysEx(HEADER_BYTES) = CByte((BytesSent * 1000 \ MapBytes) Mod 10)     ' send the 1-decimal place of complete percentage
 
     Bit8Index = HEADER_BYTES + 1 ' First 8th bit location
     ' Bit x of each top-bit byte holds bit 7 of data byte i + x. Bit8Index grows by one per group,
