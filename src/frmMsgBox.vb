@@ -61,7 +61,7 @@ Public Class frmMsgBox
         ' around htmMsg. With the designer layout that space is 368 - 268 = 100 pixels wide.
         Dim lMaxWidth As Integer = CInt(scrSize.Width * MAX_FORM_WIDTH) - widthDelta - (cliSize.Width - htmMsg.Width)
         Dim lMaxHeight As Integer = CInt(scrSize.Height * MAX_FORM_HEIGHT) - heightDelta - (cliSize.Height - htmMsg.Height)
-        If CustomMsgBox.Type = CustomMsgBoxType.Input Then lMaxHeight = lMaxHeight - (txtInput.Height - captionTopInset)
+        If CustomMsgBox.Type = CustomMsgBoxType.Input Then lMaxHeight = lMaxHeight - (txtInput.Height + captionTopInset)
 
         ' If even the designer-size message cannot fit, the standard boxes are used. InputBox
         ' returns "" on Cancel, so an empty entry is also reported as Cancel.
@@ -175,7 +175,7 @@ Public Class frmMsgBox
         htmlHeight = htmMsg.Document.Body.ScrollRectangle.Size.Height
         If htmlHeight <= lMaxHeight Then
             If htmlHeight < htmLinesMax Then
-                htmlHeight = htmLinesMax
+                htmMsg.Height = htmLinesMax
             Else
                 htmMsg.Height = htmlHeight
             End If
@@ -264,7 +264,7 @@ Public Class frmMsgBox
         End If
 
         If CustomMsgBox.Sound Then
-            My.Computer.Audio.PlaySystemSound(SystemSounds.Asterisk)
+            My.Computer.Audio.PlaySystemSound(msgSound)
         End If
 
     End Sub
