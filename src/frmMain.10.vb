@@ -36,6 +36,7 @@ Partial Public Class frmMain
                 For x As Integer = 0 To LenA - 1 : MsgPatchCustomData(PatchIndexNow, x + LineA + LenB) = MsgDataTemp(x + LineA) : Next
             End If
             ShowMsgList(lstPatchMessages, SettingsType.Patches, CByte(IIf(optPatchMsgDefault.Checked, SettingCode.UseDefault, 0)), CByte(PatchIndexNow), a + 1)
+            If bSetData Then SetDirtyState(True)
         End If
     End Sub
 #End Region
@@ -277,6 +278,7 @@ Partial Public Class frmMain
         For x As Integer = 0 To LenA - 1 : MsgStartupData(x + LineA + LenB) = MsgDataTemp(x + LineA) : Next
         ShowMsgList(lstStartupMessages, SettingsType.Globals, 0, 0, a - 1)
         ShowPageLayoutAlert()
+        If bSetData Then SetDirtyState(True, False)
     End Sub
 
     Private Sub butStartupMsgDown_Click(sender As Object, e As EventArgs) Handles butStartupMsgDown.Click
@@ -292,6 +294,7 @@ Partial Public Class frmMain
         For x As Integer = 0 To LenA - 1 : MsgStartupData(x + LineA + LenB) = MsgDataTemp(x + LineA) : Next
         ShowMsgList(lstStartupMessages, SettingsType.Globals, 0, 0, a + 1)
         ShowPageLayoutAlert()
+        If bSetData Then SetDirtyState(True, False)
     End Sub
 
 #End Region

@@ -213,6 +213,7 @@ Partial Public Class frmMain
         ' The moved message is selected again at its new position.
         ShowMsgList(lstEffectOn, SettingsType.Effects, 1, EffectIndexNow, MsgToMoveUp - 1)
         CheckValidAxeFxAndCc()
+        If bSetData Then SetDirtyState(True, False)
     End Sub
 
     Private Sub butFxMsgOnDown_Click(sender As Object, e As EventArgs) Handles butFxMsgOnDown.Click
@@ -239,6 +240,7 @@ Partial Public Class frmMain
         Next
         CheckValidAxeFxAndCc()
         ShowMsgList(lstEffectOn, SettingsType.Effects, 1, EffectIndexNow, MsgToMoveDown + 1)
+        If bSetData Then SetDirtyState(True, False)
     End Sub
 
     Private Sub butFxMsgOffAdd_Click(sender As Object, e As EventArgs) Handles butFxMsgOffAdd.Click
@@ -304,6 +306,7 @@ Partial Public Class frmMain
             MsgEffectData(0, EffectIndexNow, v + ThisMsgOffset + NextMsgLength) = TempBuffer(v + ThisMsgOffset)
         Next
         ShowMsgList(lstEffectOff, SettingsType.Effects, 0, EffectIndexNow, MsgToMoveUp - 1)
+        If bSetData Then SetDirtyState(True, False)
     End Sub
 
     Private Sub butFxMsgOffDown_Click(sender As Object, e As EventArgs) Handles butFxMsgOffDown.Click
@@ -329,6 +332,7 @@ Partial Public Class frmMain
             MsgEffectData(0, EffectIndexNow, v + ThisMsgOffset + NextMsgLength) = TempBuffer(v + ThisMsgOffset)
         Next
         ShowMsgList(lstEffectOff, SettingsType.Effects, 0, EffectIndexNow, MsgToMoveDown + 1)
+        If bSetData Then SetDirtyState(True, False)
     End Sub
 #End Region
 

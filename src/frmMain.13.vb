@@ -295,6 +295,7 @@ Partial Public Class frmMain
         End If
         ' The selection follows the moved message to its new position.
         modMessages.ShowMsgList(lstStepperMessages, SettingsType.Steppers, IIf(optStepTypeCc.Checked, modSettingsData.SettingCode.UseDefault, lstStepperMsgIndex.SelectedIndex), StepperIndexNow, intLstIndex - 1)
+        If modSettingsData.bSetData Then modSettingsData.SetDirtyState(True, False)
 
     End Sub
 
@@ -342,6 +343,7 @@ Partial Public Class frmMain
             Next i
         End If
         modMessages.ShowMsgList(lstStepperMessages, SettingsType.Steppers, IIf(optStepTypeCc.Checked, modSettingsData.SettingCode.UseDefault, lstStepperMsgIndex.SelectedIndex), StepperIndexNow, intLstIndex + 1)
+        If modSettingsData.bSetData Then modSettingsData.SetDirtyState(True, False)
 
     End Sub
 
