@@ -98,6 +98,28 @@ Public Class EmulatorTests
         Assert.StartsWith("Patch A2", sHeldLcd.Trim())
     End Sub
 
+    ''' <summary>
+    ''' With a bank change selecting the patch, a bank switch pressed before any patch selects the
+    ''' bank's patch 0 as a plain patch change, not as a reselect running its reselect code.
+    ''' </summary>
+    <Fact>
+    Public Sub BankSwitch_BeforeAnyPatchSelectsPatchZeroOfTheBank()
+        Dim sLog = NewDeviceLog()
+        Dim pressed() As String
+        OnUi(Sub()
+                 Dim f = NewTb12()
+                 f.chkGeneralBankPatch.Checked = True
+                 DataPatch(31) = 253 : DataPatch(32) = 1
+                 AssignMenu(f, f.labFsw01a, f.mnuFswBankA, True)
+                 Emulate(f, sLog, Sub(emu)
+                                      Press(emu, emu.labFsw01a, False)
+                                      pressed = Sent(sLog)
+                                  End Sub)
+             End Sub)
+        Assert.Contains("C0 00", pressed)
+        Assert.DoesNotContain("B0 2F 7F", pressed)
+    End Sub
+
     ''' <summary>An and-hold switch sends its main function at the press and adds the hold function.</summary>
     <Fact>
     Public Sub Switch_AndHoldSendsMainFunctionAtPressAndHoldFunctionOnRelease()

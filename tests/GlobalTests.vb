@@ -351,10 +351,14 @@ Public Class GlobalTests
                  f.cmbAxeFxEffectOff.SelectedIndex = 3
                  Assert.Equal(CByte(&HC3), DataGlobal(108))
                  DataEffect(31 + 32) = 5
+                 f.cmbDisplayTop.SelectedIndex = 5
+                 f.cmbDisplayBottom.SelectedIndex = 6
                  WhenShown(Of frmMsgBox)(Sub(b) ClickButton(b, "OK"))
                  f.cmbAxeFxModel.SelectedIndex = 1
                  Assert.Equal(CByte(0), DataEffect(31 + 32))
                  Assert.Equal(6, f.cmbDisplayBottom.Items.Count)
+                 Assert.Equal("Axe-FX II Scene Number", f.cmbDisplayTop.Text)
+                 Assert.Equal("Axe-FX II Scene Number", f.cmbDisplayBottom.Text)
              End Sub)
     End Sub
 

@@ -107,6 +107,7 @@ Public Class ItemTests
                  DataEffect(21) = 1
                  DataCtrl(23) = 2
                  DataGlobal(91) = 1 : DataGlobal(92) = 2
+                 DataPatch(31) = 253 : DataPatch(32) = 2
                  Dim fsw = GetFswBaseAddress(TbModel.TB5, 0, 1)
                  DataFsw(fsw) = FswAction.Effect : DataFsw(fsw + 1) = 2
 
@@ -122,6 +123,7 @@ Public Class ItemTests
                  Assert.Equal(CByte(1), DataCtrl(23))
                  Assert.Equal(New Byte() {255, 1}, {DataGlobal(91), DataGlobal(92)})
                  Assert.Equal(CByte(1), DataFsw(fsw + 1))
+                 Assert.Equal(CByte(1), DataPatch(32))
              End Sub)
     End Sub
 

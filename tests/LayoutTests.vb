@@ -153,6 +153,8 @@ Public Class LayoutTests
         OnUi(Sub()
                  Dim f = NewTb12()
                  MenuA(f, f.labFsw03a, f.mnuFswPatch1)
+                 ' Set 1 overrides the hold with this very Bank B, set 2 the main function.
+                 DataOverride = New Byte() {2, 1, 1, &H40, 3 Or &H80, &H50, 0, 1 Or &H80, &H40, 3 Or &H40, 1, 2, 0}
                  Dim Info As String = ""
                  WhenShown(Of frmFsw2)(Sub(d)
                                            Info = d.labInfo1.Text
@@ -166,6 +168,7 @@ Public Class LayoutTests
                  Assert.Equal(New Byte() {&H51, 1, 1 Or &H80}, Fsw(3))
                  Assert.Equal("and Bank B", f.labFsw03b.Text)
                  Assert.True(f.labAndHold.Visible)
+                 Assert.Equal(New Byte() {2, 0, 1, &H40, 3 Or &H40, 1, 2, 0}, Ovr())
              End Sub)
     End Sub
 
@@ -306,7 +309,7 @@ Public Class LayoutTests
                  Dim f = NewTb12()
                  MenuA(f, f.labFsw02a, f.mnuFswPageDown)
                  MenuA(f, f.labFsw02a, f.mnuFswPageLedRed)
-                 DataOverride = New Byte() {1, 2, &H40, 2 Or &H40, 5, 3, 0, &H41, 4 Or &H40, 5, 1, 0}
+                 DataOverride = New Byte() {1, 3, &H40, 2 Or &H40, 5, 3, 0, &H41, 4 Or &H40, 5, 1, 0, &H40, 12 Or &H40, 5, 2, 0}
                  CallPrivate(f, "EnableFswClear")
                  Assert.True(f.butLayoutClear.Enabled)
                  WhenShown(Of frmMsgBox)(Sub(m) ClickButton(m, "No"))

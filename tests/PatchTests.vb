@@ -262,8 +262,10 @@ Public Class PatchTests
                  Assert.Equal(New Byte() {&HB0, 7, 50, &HC0, 5}, CustomMsgs(12))
 
                  f.lstPatchMessages.SelectedIndex = 1
+                 SetDirtyState(False)
                  f.butPatchMsgUp.PerformClick()
                  Assert.Equal(New Byte() {&HC0, 5, &HB0, 7, 50}, CustomMsgs(12))
+                 Assert.StartsWith("* ", f.Text)
                  Assert.Equal(0, f.lstPatchMessages.SelectedIndex)
                  f.butPatchMsgDown.PerformClick()
                  Assert.Equal(New Byte() {&HB0, 7, 50, &HC0, 5}, CustomMsgs(12))
