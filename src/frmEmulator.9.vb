@@ -193,19 +193,19 @@ Partial Public Class frmEmulator
             If EmuFswData And &H80 Then   'Toggles momentary
                 lab.Text = "and "
             Else
-                Dim bOr As Boolean = False
+                Dim bIsMomTog As Boolean = False
                 ' This tests the A action (low nibble) for EffectToggle and reads that effect's
                 ' byte 17 through the A data in byte 1. The B label's joining word depends on how
                 ' the A effect is held.
                 If (_FswLayoutNow(ind, 0) And &HF) = 6 Then   'Effects can be OR by HB in Global or Personal flag3
                     Dim HoldPoster As Byte = ReadByteType(SettingsType.Effects, _FswLayoutNow(ind, 1), 17)
                     Select Case HoldPoster
-                        Case 2, 3  'Personal or Global may force OR
-                            bOr = True
-                        Case Else  '(may be 0) Not an OR
+                        Case EffectFswType.MomentaryFsw, EffectFswType.ToggleMomentaryFsw  'these join with AND
+                            bIsMomTog = True
+                        Case Else  'the other types join with OR
                     End Select
                 End If
-                lab.Text = IIf(bOr, "and ", "or ").ToString()
+                lab.Text = IIf(bIsMomTog, "and ", "or ").ToString()
             End If
         End If
 
