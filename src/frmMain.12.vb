@@ -452,12 +452,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub spnStepCcNumber_ValueChanged(sender As Object, e As EventArgs) Handles spnStepCcNumber.ValueChanged
-        ' z keeps the previous value across calls so NoCC32 can compare the new value against it.
-        Static z As Integer
+        ' The previous value is kept across calls so NoCC32 can compare the new value against it.
+        Static StepCcNumberPrev As Integer
 
         ' Catches up/down clicks near NoCC32
-        spnStepCcNumber.Value = NoCC32(spnStepCcNumber.Value, z)
-        z = spnStepCcNumber.Value
+        spnStepCcNumber.Value = NoCC32(spnStepCcNumber.Value, StepCcNumberPrev)
+        StepCcNumberPrev = spnStepCcNumber.Value
         If StepperIndexNow < 0 Then Exit Sub
         ' Byte 20 is written only for CC steppers.
         If (DataStepper((17 + (StepperIndexNow * 70))) And 1) = 0 Then SetData(SettingsType.Steppers, 20 + (StepperIndexNow * 70), spnStepCcNumber.Value)

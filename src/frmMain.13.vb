@@ -381,14 +381,14 @@ Partial Public Class frmMain
     ''' This keeps the last accepted CC number so NoCC32 receives both the new and the previous
     ''' value.
     ''' </summary>
-    Dim aa As Integer
+    Dim PedalCcNumberPrev As Integer
 
     Private Sub spnPedalCcNumber_ValueChanged(sender As Object, e As EventArgs) Handles spnPedalCcNumber.ValueChanged
 
         Dim numCc As NumericUpDown = sender
         ' Writing Value here raises ValueChanged again when NoCC32 changes it.
-        numCc.Value = NoCC32(numCc.Value, aa)
-        aa = numCc.Value
+        numCc.Value = NoCC32(numCc.Value, PedalCcNumberPrev)
+        PedalCcNumberPrev = numCc.Value
         If CtrlIndexNow < 0 Then
             Exit Sub
         End If

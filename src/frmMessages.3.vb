@@ -683,16 +683,16 @@ Partial Public Class frmMessages
 
     End Sub
 
-    Dim spnCcNumber6 As Integer
+    Dim CcNumberPrev As Integer
 
     Private Sub spnCcNumber_ValueChanged(sender As Object, e As EventArgs) Handles spnCCnumber.ValueChanged
 
         Dim ctl As NumericUpDown = CType(sender, NumericUpDown)
 
         ' block CC 32 
-        ctl.Value = NoCC32(CInt(ctl.Value), spnCcNumber6)
+        ctl.Value = NoCC32(CInt(ctl.Value), CcNumberPrev)
         ' Kept as the previous value for the next call to NoCC32.
-        spnCcNumber6 = CInt(ctl.Value)
+        CcNumberPrev = CInt(ctl.Value)
 
         ' The label shows only while CC 6 is picked.
         labCcNumber6.Visible = (ctl.Value = 6)

@@ -44,10 +44,10 @@ Public Class frmName
   ''' <summary>
   ''' Previous accepted CC number, passed to NoCC32 with the new one.
   ''' </summary>
-  Private ac As Integer
+  Private CcNumberPrev As Integer
   Private Sub spnCcNumber_ValueChanged(sender As Object, e As EventArgs) Handles spnCcNumber.ValueChanged
-    spnCcNumber.Value = NoCC32(CInt(spnCcNumber.Value), ac)
-    ac = CInt(spnCcNumber.Value)
+    spnCcNumber.Value = NoCC32(CInt(spnCcNumber.Value), CcNumberPrev)
+    CcNumberPrev = CInt(spnCcNumber.Value)
     frmName_NameEntry.CcNumber = CByte(spnCcNumber.Value)
   End Sub
   Private Sub spnCcNumber_KeyDown(sender As Object, e As KeyEventArgs) Handles spnCcNumber.KeyDown, spnEffectOff.KeyDown, spnEffectOn.KeyDown
