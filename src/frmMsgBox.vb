@@ -52,10 +52,10 @@ Public Class frmMsgBox
         Dim captionTopInset As Integer = cliSize.Height - butMsg3.Top - butMsg3.Height
 
         ' The designer width of htmMsg is the narrowest message width allowed.
-        Dim htmLinesMin As Double = htmMsg.Width
+        Dim htmWidthMin As Integer = htmMsg.Width
         ' Minimum message height is 2 font lines for input and 3 otherwise. For example, a font
         ' height of 18 gives 54.
-        Dim htmLinesMax As Integer = CInt(IIf(CustomMsgBox.Type = CustomMsgBoxType.Input, 2, 3)) * Font.Height
+        Dim htmHeightMin As Integer = CInt(IIf(CustomMsgBox.Type = CustomMsgBoxType.Input, 2, 3)) * Font.Height
 
         ' Message-area limit is the screen share minus the window frame minus the client space
         ' around htmMsg. With the designer layout that space is 368 - 268 = 100 pixels wide.
@@ -65,7 +65,7 @@ Public Class frmMsgBox
 
         ' If even the designer-size message cannot fit, the standard boxes are used. InputBox
         ' returns "" on Cancel, so an empty entry is also reported as Cancel.
-        If lMaxWidth < htmLinesMin Or lMaxHeight < htmLinesMax Then
+        If lMaxWidth < htmWidthMin Or lMaxHeight < htmHeightMin Then
             'Not sufficient screen space so show a standard message box if the requested font size...
             If CustomMsgBox.Type = CustomMsgBoxType.Input Then
                 CustomMsgBox.InputText = InputBox(CustomMsgBox.Message, CustomMsgBox.Title, CustomMsgBox.InputText)
@@ -140,7 +140,7 @@ Public Class frmMsgBox
         ' measured at lMaxWidth. lTop always holds a width known to give that height, and lBot one
         ' that is too narrow. The loop stops when they are less than 2 apart. For example,
         ' 268..1200 tests 734 first.
-        Dim lBot As Integer = CInt(htmLinesMin)
+        Dim lBot As Integer = htmWidthMin
         Dim lTop As Integer = lMaxWidth
         Dim lTest As Integer = (lBot + lTop) >> 1
         Dim htmlHeight As Integer = htmMsg.Document.Body.ScrollRectangle.Size.Height
@@ -167,15 +167,15 @@ Public Class frmMsgBox
         End If
         If lMsgWidth > lMaxWidth Then lMsgWidth = lMaxWidth
         ' The caption or the default input text can widen the message beyond the search result,
-        ' but never past lMaxWidth or below htmLinesMin.
+        ' but never past lMaxWidth or below htmWidthMin.
         If lMsgWidth > idealWidth Then idealWidth = lMsgWidth
-        If idealWidth < htmLinesMin Then idealWidth = CInt(htmLinesMin)
+        If idealWidth < htmWidthMin Then idealWidth = htmWidthMin
         htmMsg.Width = idealWidth
 
         htmlHeight = htmMsg.Document.Body.ScrollRectangle.Size.Height
         If htmlHeight <= lMaxHeight Then
-            If htmlHeight < htmLinesMax Then
-                htmMsg.Height = htmLinesMax
+            If htmlHeight < htmHeightMin Then
+                htmMsg.Height = htmHeightMin
             Else
                 htmMsg.Height = htmlHeight
             End If
@@ -190,12 +190,12 @@ Public Class frmMsgBox
             htmMsg.Height = lMaxHeight
             If htmMsg.Width > lMaxWidth Then
                 htmMsg.Width = lMaxWidth
-            ElseIf htmMsg.Width < htmLinesMin Then
+            ElseIf htmMsg.Width < htmWidthMin Then
                 'The rectangle returned by Me.Document.Body.ScrollRectangle.Size is wrong by a few
-                'pixels while textLinesMin is seen to be the scrollRectangle size when the form 
+                'pixels while htmWidthMin is seen to be the scrollRectangle size when the form 
                 'is created in the WebBrowser Visual Control property pages.
                 'The difference could be something to do with word-wrapping.
-                htmMsg.Width = CInt(htmLinesMin)
+                htmMsg.Width = htmWidthMin
             End If
         End If
 
