@@ -1,7 +1,0 @@
-Imports System.IO.Ports
-
-Partial Public Class frmMain
-    Inherits Form
-    Implements IMessageFilter
-
-End Class
