@@ -1,6 +1,54 @@
 Partial Class frmMessages
     Inherits System.Windows.Forms.Form
-
+    Friend WithEvents spnPcChannel As NumericUpDown
+    Friend WithEvents spnPcNumber As NumericUpDown
+    Friend WithEvents Label7 As Label
+    Friend WithEvents labOther3 As Label
+    Friend WithEvents labOther2 As Label
+    Friend WithEvents spnOther1 As NumericUpDown
+    Friend WithEvents spnOther3 As NumericUpDown
+    Friend WithEvents spnOther2 As NumericUpDown
+    Friend WithEvents labOther1 As Label
+    Friend WithEvents optMfcBankNow As RadioButton
+    Friend WithEvents optMfcBankDown As RadioButton
+    Friend WithEvents optMfcBankUp As RadioButton
+    Friend WithEvents optMfcPagePrev As RadioButton
+    Friend WithEvents optMfcPageDown As RadioButton
+    Friend WithEvents optMfcPageUp As RadioButton
+    Friend WithEvents optMfcPage As RadioButton
+    Friend WithEvents Label13 As Label
+    Friend WithEvents spnRpnChannel As NumericUpDown
+    Friend WithEvents spnRpnLsbData As NumericUpDown
+    Friend WithEvents chkRpnLsbData As CheckBox
+    Friend WithEvents labRpnMsbData As Label
+    Friend WithEvents spnRpnMsbData As NumericUpDown
+    Friend WithEvents labRpnLsb As Label
+    Friend WithEvents spnRpnLsb As NumericUpDown
+    Friend WithEvents labRpnMsb As Label
+    Friend WithEvents optAdjustment As RadioButton
+    Friend WithEvents chkNullRPN As CheckBox
+    Friend WithEvents optRPN As RadioButton
+    Friend WithEvents optNRPN As RadioButton
+    Friend WithEvents chkRpnRunStatus As CheckBox
+    Friend WithEvents spnRpnMsb As NumericUpDown
+    Friend WithEvents spnSysExDec As NumericUpDown
+    Friend WithEvents labHex As Label
+    Friend WithEvents butHex As Button
+    Friend WithEvents labSysExCharError As Label
+    Friend WithEvents labConvert As Label
+    Friend WithEvents labSysExInfo As Label
+    Friend WithEvents txtSysEx As TextBox
+    Friend WithEvents labMsgSpace As Label
+    Friend WithEvents butChecksum As Button
+    Friend WithEvents labSysExFormat As Label
+    Friend WithEvents ToolTip As ToolTip
+    Friend WithEvents pnlMidiSysEx As Panel
+    Friend WithEvents labCcInfo As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents chkPcMSB As CheckBox
+    Friend WithEvents spnPcLSB As NumericUpDown
+    Friend WithEvents chkPcLSB As CheckBox
+    Friend WithEvents spnPcMSB As NumericUpDown
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents Label17 As System.Windows.Forms.Label
@@ -46,4 +94,5 @@ Partial Class frmMessages
     Friend WithEvents optMfcAxeFxLooper As RadioButton
     Friend WithEvents optMfcBankPrev As RadioButton
     Friend WithEvents optMfcPatchReset As RadioButton
+
 End Class
