@@ -758,7 +758,7 @@ Module modFootswitches
     ''' </summary>
     Function FswExistOnPage(ModelInd As Byte, PageInd As Byte) As Byte
         Dim xReturn As Byte = FswOnPageEnum.NoFswOnPage
-        Dim cFsw As Byte = GetFswCount(CType(ModelIndexNow, TbModel))
+        Dim cFsw As Byte = GetFswCount(CType(ModelInd, TbModel))
         Dim BaseAdr As Integer
         Dim FoundDefOvr As Byte = &H0
         Dim OvrCount As Integer
