@@ -103,15 +103,16 @@ Partial Public Class frmMain
                 If (p \ 10) = bIndex Then SetData(SettingsType.Patches, 31 + b * 28, 255)
             End If
         Next
-        RemoveMatchingRangeFsw(FswAction.BankFunction, FswAction.BankFunction, bIndex, bIndex)
-        RemoveMatchingRangeBS2(FswAction.BankFunction, FswAction.BankFunction, bIndex, bIndex)
-        RemoveMatchingRangeOverride(FswAction.BankFunction, FswAction.BankFunction, bIndex, bIndex, True, 192)
+        ' Links to later banks are not lowered here: ReorderBankIndexes below remaps them.
+        RemoveMatchingRangeFsw(FswAction.BankFunction, FswAction.BankFunction, bIndex, bIndex, False)
+        RemoveMatchingRangeBS2(FswAction.BankFunction, FswAction.BankFunction, bIndex, bIndex, False)
+        RemoveMatchingRangeOverride(FswAction.BankFunction, FswAction.BankFunction, bIndex, bIndex, True, 192, False)
         ' Patch-based actions cover every patch of the removed bank; for bank 2 that is patches 20
         ' to 29.
-        RemoveMatchingRangeFsw(FswAction.PatchBank, FswAction.PatchBankChange, CByte(bIndex * 10), CByte((bIndex + 1) * 10 - 1))
-        RemoveMatchingRangeBS2(FswAction.PatchBank, FswAction.PatchBankChange, CByte(bIndex * 10), CByte((bIndex + 1) * 10 - 1))
-        RemoveMatchingRangeOverride(FswAction.PatchBank, FswAction.PatchBankChange, CByte(bIndex * 10), CByte((bIndex + 1) * 10 - 1), False, 192)
-        RemoveMatchingRangeMessage(MfcMsg.Bank, MfcMsg.Bank, bIndex)
+        RemoveMatchingRangeFsw(FswAction.PatchBank, FswAction.PatchBankChange, CByte(bIndex * 10), CByte((bIndex + 1) * 10 - 1), False)
+        RemoveMatchingRangeBS2(FswAction.PatchBank, FswAction.PatchBankChange, CByte(bIndex * 10), CByte((bIndex + 1) * 10 - 1), False)
+        RemoveMatchingRangeOverride(FswAction.PatchBank, FswAction.PatchBankChange, CByte(bIndex * 10), CByte((bIndex + 1) * 10 - 1), False, 192, False)
+        RemoveMatchingRangeMessage(MfcMsg.Bank, MfcMsg.Bank, bIndex, False)
 
         ' Remove this item from the listbox
         nBankIndexNew = lstPatchBank.SelectedIndex

@@ -500,9 +500,10 @@ Module modFootswitches
 
     ''' <summary>
     ''' Clears default footswitch halves whose action lies in the given range and whose data lies in
-    ''' the data range, and shifts higher data values down by one, for every model and page.
+    ''' the data range, and shifts higher data values down by one unless bDecrementHigherIndexes is
+    ''' False, for every model and page.
     ''' </summary>
-    Sub RemoveMatchingRangeFsw(DefActionMin As FswAction, DefActionMax As FswAction, DefDataMin As Byte, DefDataMax As Byte)
+    Sub RemoveMatchingRangeFsw(DefActionMin As FswAction, DefActionMax As FswAction, DefDataMin As Byte, DefDataMax As Byte, Optional bDecrementHigherIndexes As Boolean = True)
         Dim xFswBase As Integer
         Dim testActn As Byte
         Dim testData As Byte
@@ -535,7 +536,7 @@ Module modFootswitches
                         Else
                             ' Items above the removed range are renumbered down by one so each
                             ' switch still points at the same item after removal.
-                            If testData > DefDataMax Then
+                            If testData > DefDataMax And bDecrementHigherIndexes Then
                                 SetData(SettingsType.Footswitches, (1 + xFswBase), CByte(testData - 1))
                             End If
                         End If
@@ -552,7 +553,7 @@ Module modFootswitches
                             SetData(SettingsType.Footswitches, xFswBase, DataFsw(xFswBase) And &HF)
                             SetData(SettingsType.Footswitches, (2 + xFswBase), 255)
                         Else
-                            If testData > DefDataMax Then
+                            If testData > DefDataMax And bDecrementHigherIndexes Then
                                 testData -= 1
                                 If Not bIsActnA Then testData = testData Or (GetFswDefaultData(CType(model, TbModel), page, fsw, False) And &H80)
                                 SetData(SettingsType.Footswitches, (2 + xFswBase), testData)
@@ -569,7 +570,7 @@ Module modFootswitches
     ''' The BS2 version of the range removal covers expansion pedals 1 and 2 only, and only where
     ''' the global controller use for that pedal is FswPedal.
     ''' </summary>
-    Sub RemoveMatchingRangeBS2(DefActionMin As FswAction, DefActionMax As FswAction, DefDataMin As Byte, DefDataMax As Byte)
+    Sub RemoveMatchingRangeBS2(DefActionMin As FswAction, DefActionMax As FswAction, DefDataMin As Byte, DefDataMax As Byte, Optional bDecrementHigherIndexes As Boolean = True)
         Dim xFswBase As Integer
         Dim testActn As Byte
         Dim testData As Byte
@@ -589,7 +590,7 @@ Module modFootswitches
                             SetData(SettingsType.Footswitches, (0 + xFswBase), CByte(DataFsw((0 + xFswBase)) And &HF0))
                             SetData(SettingsType.Footswitches, (1 + xFswBase), 255)
                         Else
-                            If testData > DefDataMax Then
+                            If testData > DefDataMax And bDecrementHigherIndexes Then
                                 SetData(SettingsType.Footswitches, (1 + xFswBase), CByte(testData - 1))
                             End If
                         End If
@@ -604,7 +605,7 @@ Module modFootswitches
                             SetData(SettingsType.Footswitches, (0 + xFswBase), CByte(DataFsw((0 + xFswBase)) And &HF))
                             SetData(SettingsType.Footswitches, (2 + xFswBase), 255)
                         Else
-                            If testData > DefDataMax Then
+                            If testData > DefDataMax And bDecrementHigherIndexes Then
                                 testData -= 1
                                 If Not bIsActnA Then testData = testData Or (DataFsw((2 + xFswBase)) And &H80)
                                 SetData(SettingsType.Footswitches, (2 + xFswBase), testData)

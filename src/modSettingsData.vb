@@ -2271,11 +2271,12 @@ Module modSettingsData
 
     ''' <summary>
     ''' Removes override halves whose action and data both fall in the given ranges. Data above the
-    ''' range is lowered by one so references stay correct after an item is deleted. Example:
-    ''' deleting effect 5 (data 5 to 5) removes halves pointing at 5 and turns 7 into 6. RemoveAB
-    ''' picks the halves: 64 for A, 128 for B, 192 (the default) for both.
+    ''' range is lowered by one, unless bDecrementHigherIndexes is False, so references stay correct
+    ''' after an item is deleted. Example: deleting effect 5 (data 5 to 5) removes halves pointing at
+    ''' 5 and turns 7 into 6. RemoveAB picks the halves: 64 for A, 128 for B, 192 (the default) for
+    ''' both.
     ''' </summary>
-    Public Sub RemoveMatchingRangeOverride(OvrActionMin As FswAction, OvrActionMax As FswAction, OvrDataMin As Byte, OvrDataMax As Byte, bUseDataMask As Boolean, Optional RemoveAB As Byte = 192)
+    Public Sub RemoveMatchingRangeOverride(OvrActionMin As FswAction, OvrActionMax As FswAction, OvrDataMin As Byte, OvrDataMax As Byte, bUseDataMask As Boolean, Optional RemoveAB As Byte = 192, Optional bDecrementHigherIndexes As Boolean = True)
         Dim iBlockStart, iAddress As Integer
         Dim bRemoved, bNoHold As Boolean
         Dim bytValue As Byte
@@ -2293,7 +2294,7 @@ Module modSettingsData
                             bytValue = DataOverride(doOvrByte1 + iAddress)
                             If bytValue >= bytMin And bytValue <= bytMax Then
                                 bRemoved = RemoveOverride(CByte(iGroup), iAddress, True)
-                            ElseIf bytValue > bytMax Then
+                            ElseIf bytValue > bytMax And bDecrementHigherIndexes Then
                                 SetData(SettingsType.Override, iAddress + doOvrByte1, CByte(bytValue - 1))
                             End If
                         End If
@@ -2309,7 +2310,7 @@ Module modSettingsData
                             If Not bNoHold Then bytValue = bytValue And dfFswDataMask
                             If bytValue >= bytMin And bytValue <= bytMax Then
                                 RemoveOverride(CByte(iGroup), iAddress, False)
-                            ElseIf bytValue > bytMax Then
+                            ElseIf bytValue > bytMax And bDecrementHigherIndexes Then
                                 bytValue = CByte(bytValue - 1)
                                 ' For actions above 4, the and-hold bit is put back after the data
                                 ' is lowered.

@@ -70,7 +70,8 @@ Public Class PatchTests
              End Sub)
     End Sub
 
-    ' A0 toggled to B5 (removed), A1 to C2 (becomes B2).
+    ' A0 toggled to B5 (removed), A1 to C2 (becomes B2); switches to C0 and to Bank C and a
+    ' startup message to Bank C follow Bank C to B.
     <Fact>
     Public Sub BankRemove_MiddleBankShiftsLaterBanksAndDropsLinksToIt()
         OnUi(Sub()
@@ -81,6 +82,10 @@ Public Class PatchTests
                  MsgPatchCustomSize(23) = 2 : MsgPatchCustomData(23, 0) = &HC1 : MsgPatchCustomData(23, 1) = 4
                  DataPatch(31 + 0 * 28) = 15
                  DataPatch(31 + 1 * 28) = 22
+                 Dim fsw = GetFswBaseAddress(TbModel.TB5, 0, 1)
+                 DataFsw(fsw) = FswAction.PatchBank : DataFsw(fsw + 1) = 20
+                 DataFsw(fsw + 3) = FswAction.BankFunction : DataFsw(fsw + 4) = 2
+                 MsgStartupSize = 3 : MsgStartupData(0) = &HF9 : MsgStartupData(1) = MfcMsg.Bank : MsgStartupData(2) = 2
                  f.lstPatchBank.SelectedIndex = 1
                  WhenShown(Of frmMsgBox)(Sub(m) ClickButton(m, "OK"))
                  f.butBankRemove.PerformClick()
@@ -93,6 +98,7 @@ Public Class PatchTests
                  Assert.Empty(CustomMsgs(23))
                  Assert.Equal(CByte(255), DataPatch(31 + 0 * 28))
                  Assert.Equal(CByte(12), DataPatch(31 + 1 * 28))
+                 Assert.Equal(New Byte() {10, 1, 1}, {DataFsw(fsw + 1), DataFsw(fsw + 4), MsgStartupData(2)})
              End Sub)
     End Sub
 
