@@ -858,7 +858,8 @@ Module modMessages
 
         'startup
         For d As Integer = 0 To MsgStartupSize - 3
-            If MsgStartupSize < 3 Then Exit For
+            ' The For bound is read once, so this ends the scan at the end of a shrunk sequence.
+            If d > MsgStartupSize - 3 Then Exit For
             If MsgStartupData(d) = &HF9 Then
                 btConverted = MsgStartupData(d + 1)
                 If btConverted >= DefActionMin And btConverted <= DefActionMax Then
@@ -886,7 +887,7 @@ Module modMessages
 
         'patches
         For d As Integer = 0 To MsgPatchDefaultSize - 3
-            If MsgPatchDefaultSize < 3 Then Exit For
+            If d > MsgPatchDefaultSize - 3 Then Exit For
             If MsgPatchDefaultData(d) = &HF9 Then
                 btConverted = MsgPatchDefaultData(d + 1)
                 If btConverted >= DefActionMin And btConverted <= DefActionMax Then
@@ -908,7 +909,7 @@ Module modMessages
         ' 39.
         For p As Integer = 0 To CByte(DataBank(0) * 10) - 1
             For d As Integer = 0 To MsgPatchCustomSize(p) - 3
-                If MsgPatchCustomSize(p) < 3 Then Exit For
+                If d > MsgPatchCustomSize(p) - 3 Then Exit For
                 If MsgPatchCustomData(p, d) = &HF9 Then
                     btConverted = MsgPatchCustomData(p, d + 1)
                     If btConverted >= DefActionMin And btConverted <= DefActionMax Then
@@ -934,7 +935,7 @@ Module modMessages
             ' ShowMsgList.
             For st As Byte = 0 To 1
                 For data = 0 To MsgEffectSize(st, fx) - 3
-                    If MsgEffectSize(st, fx) < 3 Then Exit For
+                    If data > MsgEffectSize(st, fx) - 3 Then Exit For
                     If MsgEffectData(st, fx, data) = &HF9 Then
                         btConverted = MsgEffectData(st, fx, data + 1)
                         If btConverted >= DefActionMin And btConverted <= DefActionMax Then
@@ -960,7 +961,7 @@ Module modMessages
         'steppers
         For st As Integer = 0 To DataStepper(0) - 1
             For d As Integer = 0 To MsgStepDefaultSize(st) - 3
-                If MsgStepDefaultSize(st) < 3 Then Exit For
+                If d > MsgStepDefaultSize(st) - 3 Then Exit For
                 If MsgStepDefaultData(st, d) = &HF9 Then
                     btConverted = MsgStepDefaultData(st, d + 1)
                     If btConverted >= DefActionMin And btConverted <= DefActionMax Then
@@ -983,7 +984,7 @@ Module modMessages
             ' Each stepper has 15 custom sequences, indexed 0 to 14 as in ClearMessageSizes.
             For p As Integer = 0 To 14
                 For data = 0 To MsgStepCustomSize(p, st) - 3
-                    If MsgStepCustomSize(p, st) < 3 Then Exit For
+                    If data > MsgStepCustomSize(p, st) - 3 Then Exit For
                     If MsgStepCustomData(p, st, data) = &HF9 Then
                         btConverted = MsgStepCustomData(p, st, data + 1)
                         If btConverted >= DefActionMin And btConverted <= DefActionMax Then

@@ -110,6 +110,9 @@ Public Class ItemTests
                  DataPatch(31) = 253 : DataPatch(32) = 2
                  Dim fsw = GetFswBaseAddress(TbModel.TB5, 0, 1)
                  DataFsw(fsw) = FswAction.Effect : DataFsw(fsw + 1) = 2
+                 Dim OnDelay As Byte() = {&HB0, 7, 100, &HF9, MfcMsg.EffectOn, 1}
+                 MsgStartupSize = 6 : MsgEffectSize(1, 2) = 6
+                 For i = 0 To 5 : MsgStartupData(i) = OnDelay(i) : MsgEffectData(1, 2, i) = OnDelay(i) : Next
 
                  f.lstEffects.SelectedItem = "Tap"
                  Assert.False(f.butEffectRemove.Enabled)
@@ -124,6 +127,8 @@ Public Class ItemTests
                  Assert.Equal(New Byte() {255, 1}, {DataGlobal(91), DataGlobal(92)})
                  Assert.Equal(CByte(1), DataFsw(fsw + 1))
                  Assert.Equal(CByte(1), DataPatch(32))
+                 Assert.Equal(New Byte() {3, &HB0, 7, 100}, {MsgStartupSize, MsgStartupData(0), MsgStartupData(1), MsgStartupData(2)})
+                 Assert.Equal(New Byte() {3, &HB0, 7, 100}, {MsgEffectSize(1, 1), MsgEffectData(1, 1, 0), MsgEffectData(1, 1, 1), MsgEffectData(1, 1, 2)})
              End Sub)
     End Sub
 
