@@ -771,6 +771,7 @@ Module modMessages
                                 Else
                                     lst.Items.Add(IncompleteMsg(t + 1, MsgLen - 1, "MFC Command"))
                                     MsgShowing(mlt, MsgNum, 1) = MsgLen - t
+                                    Exit Do
                                 End If
 
                             ' Status bytes such as F4, F5 and F7 outside SysEx land here as

@@ -115,6 +115,10 @@ Public Class MessageTests
                  Assert.Equal("SONG POSITION POINTER  Value:257", Shown(5))
                  Assert.Equal("MFC: Pause 1000 milliseconds", Shown(6))
                  Assert.Equal("MFC: Previous Bank", Shown(8))
+
+                 SetMsgs(0, &HB0, 7, 100, &HF9, 12)
+                 ShowMsgList(f.lstPatchMessages, SettingsType.Patches, 0, 0)
+                 Assert.Equal(New String() {"CONTROL CHANGE  Channel:1  Number:7  Value:100", "Incomplete MFC Command Data: 0C "}, Listed(f))
              End Sub)
     End Sub
 
