@@ -100,6 +100,7 @@ Public Class MessageTests
             New Byte() {&HF2, 1, 2},
             New Byte() {&HF9, 4, 250},
             New Byte() {&HF9, 0, 0},
+            New Byte() {&HF9, 12, 224},
             New Byte() {&HF9, 10, 35}}
         OnUi(Sub()
                  Dim f = PatchMessages()
@@ -114,7 +115,7 @@ Public Class MessageTests
                  Next
                  Assert.Equal("SONG POSITION POINTER  Value:257", Shown(5))
                  Assert.Equal("MFC: Pause 1000 milliseconds", Shown(6))
-                 Assert.Equal("MFC: Previous Bank", Shown(8))
+                 Assert.Equal("MFC: Previous Bank", Shown(9))
 
                  SetMsgs(0, &HB0, 7, 100, &HF9, 12)
                  ShowMsgList(f.lstPatchMessages, SettingsType.Patches, 0, 0)
