@@ -2530,11 +2530,12 @@ Module modSettingsData
             End If
         Next
         ' Every window of three bytes is checked. Where &HF9 is followed by 10, the next byte is
-        ' run through bankMap. Messages shorter than 3 bytes are skipped.
+        ' run through bankMap when it is a bank number; codes 32 to 35 (Bank Down to Previous
+        ' Bank) are kept. Messages shorter than 3 bytes are skipped.
         If Not (MsgStartupSize < 3) Then
             For i As Integer = 0 To MsgStartupSize - 3
                 If MsgStartupData(i) = &HF9 Then
-                    If MsgStartupData(i + 1) = 10 Then
+                    If MsgStartupData(i + 1) = 10 AndAlso MsgStartupData(i + 2) <= MAX_BANK Then
                         MsgStartupData(i + 2) = bankMap(MsgStartupData(i + 2))
                     End If
                 End If
@@ -2543,7 +2544,7 @@ Module modSettingsData
         If Not (MsgPatchDefaultSize < 3) Then
             For i As Integer = 0 To MsgPatchDefaultSize - 3
                 If MsgPatchDefaultData(i) = &HF9 Then
-                    If MsgPatchDefaultData(i + 1) = 10 Then
+                    If MsgPatchDefaultData(i + 1) = 10 AndAlso MsgPatchDefaultData(i + 2) <= MAX_BANK Then
                         MsgPatchDefaultData(i + 2) = bankMap(MsgPatchDefaultData(i + 2))
                     End If
                 End If
@@ -2553,7 +2554,7 @@ Module modSettingsData
             If Not (MsgPatchCustomSize(iPatch) < 3) Then
                 For i As Integer = 0 To MsgPatchCustomSize(iPatch) - 3
                     If MsgPatchCustomData(iPatch, i) = &HF9 Then
-                        If MsgPatchCustomData(iPatch, i + 1) = 10 Then
+                        If MsgPatchCustomData(iPatch, i + 1) = 10 AndAlso MsgPatchCustomData(iPatch, i + 2) <= MAX_BANK Then
                             MsgPatchCustomData(iPatch, i + 2) = bankMap(MsgPatchCustomData(iPatch, i + 2))
                         End If
                     End If
@@ -2565,7 +2566,7 @@ Module modSettingsData
                 If Not (MsgEffectSize(iOnOff, iEffect) < 3) Then
                     For i As Integer = 0 To MsgEffectSize(iOnOff, iEffect) - 3
                         If MsgEffectData(iOnOff, iEffect, i) = &HF9 Then
-                            If MsgEffectData(iOnOff, iEffect, i + 1) = 10 Then
+                            If MsgEffectData(iOnOff, iEffect, i + 1) = 10 AndAlso MsgEffectData(iOnOff, iEffect, i + 2) <= MAX_BANK Then
                                 MsgEffectData(iOnOff, iEffect, i + 2) = bankMap(MsgEffectData(iOnOff, iEffect, i + 2))
                             End If
                         End If
@@ -2577,7 +2578,7 @@ Module modSettingsData
             If Not (MsgStepDefaultSize(iStepper) < 3) Then
                 For i As Integer = 0 To MsgStepDefaultSize(iStepper) - 3
                     If MsgStepDefaultData(iStepper, i) = &HF9 Then
-                        If MsgStepDefaultData(iStepper, i + 1) = 10 Then
+                        If MsgStepDefaultData(iStepper, i + 1) = 10 AndAlso MsgStepDefaultData(iStepper, i + 2) <= MAX_BANK Then
                             MsgStepDefaultData(iStepper, i + 2) = bankMap(MsgStepDefaultData(iStepper, i + 2))
                         End If
                     End If
@@ -2589,7 +2590,7 @@ Module modSettingsData
                 If Not (MsgStepCustomSize(iStep, iStepper) < 3) Then
                     For i As Integer = 0 To MsgStepCustomSize(iStep, iStepper) - 3
                         If MsgStepCustomData(iStep, iStepper, i) = &HF9 Then
-                            If MsgStepCustomData(iStep, iStepper, i + 1) = 10 Then
+                            If MsgStepCustomData(iStep, iStepper, i + 1) = 10 AndAlso MsgStepCustomData(iStep, iStepper, i + 2) <= MAX_BANK Then
                                 MsgStepCustomData(iStep, iStepper, i + 2) = bankMap(MsgStepCustomData(iStep, iStepper, i + 2))
                             End If
                         End If

@@ -71,7 +71,7 @@ Public Class PatchTests
     End Sub
 
     ' A0 toggled to B5 (removed), A1 to C2 (becomes B2); switches to C0 and to Bank C and a
-    ' startup message to Bank C follow Bank C to B.
+    ' startup message to Bank C follow Bank C to B, and a Bank Up message stays.
     <Fact>
     Public Sub BankRemove_MiddleBankShiftsLaterBanksAndDropsLinksToIt()
         OnUi(Sub()
@@ -85,7 +85,8 @@ Public Class PatchTests
                  Dim fsw = GetFswBaseAddress(TbModel.TB5, 0, 1)
                  DataFsw(fsw) = FswAction.PatchBank : DataFsw(fsw + 1) = 20
                  DataFsw(fsw + 3) = FswAction.BankFunction : DataFsw(fsw + 4) = 2
-                 MsgStartupSize = 3 : MsgStartupData(0) = &HF9 : MsgStartupData(1) = MfcMsg.Bank : MsgStartupData(2) = 2
+                 MsgStartupSize = 6
+                 For i = 0 To 5 : MsgStartupData(i) = {&HF9, MfcMsg.Bank, 2, &HF9, MfcMsg.Bank, 33}(i) : Next
                  f.lstPatchBank.SelectedIndex = 1
                  WhenShown(Of frmMsgBox)(Sub(m) ClickButton(m, "OK"))
                  f.butBankRemove.PerformClick()
@@ -98,7 +99,7 @@ Public Class PatchTests
                  Assert.Empty(CustomMsgs(23))
                  Assert.Equal(CByte(255), DataPatch(31 + 0 * 28))
                  Assert.Equal(CByte(12), DataPatch(31 + 1 * 28))
-                 Assert.Equal(New Byte() {10, 1, 1}, {DataFsw(fsw + 1), DataFsw(fsw + 4), MsgStartupData(2)})
+                 Assert.Equal(New Byte() {10, 1, 1, 33}, {DataFsw(fsw + 1), DataFsw(fsw + 4), MsgStartupData(2), MsgStartupData(5)})
              End Sub)
     End Sub
 
